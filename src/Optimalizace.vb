@@ -453,6 +453,7 @@ Public Class Optimalizace
     End Sub
 
     Private Sub NápovědaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NápovědaToolStripMenuItem.Click
+        Help_Optimalizace.Show()
     End Sub
 
     Private Sub Run_genetic_algorithm()

@@ -1,0 +1,88 @@
+Public Class ZakazkyTests
+
+    <Fact>
+    Public Sub Open_database_loads_the_orders_and_the_bottleneck_choices()
+        Ui.Bezet(Sub()
+                     Dim z = Formy.Zakazky
+                     z.Show()
+                     Assert.Empty(Ui.Krok(Sub() z.DB_open_button.PerformClick()))
+                     Assert.Equal(0, z.Zakazky_tabulka.Rows.Count)
+                     Assert.True(z.DB_open_button.Enabled)
+
+                     Program1.Otevrit_databazi()
+                     Assert.Equal({"ORDERID", "PARTID", "ORDSIZE", "DUEDATE", "PRIORITY"}, z.Zakazky_tabulka.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+                     Assert.Equal(6, z.Zakazky_tabulka.Rows.Count)
+                     Dim radek = z.Zakazky_tabulka.Rows(1)
+                     Assert.Equal("2.", radek.HeaderCell.Value)
+                     Assert.Equal("Z002", radek.Cells(0).Value)
+                     Assert.Equal("VYR-B", radek.Cells(1).Value)
+                     Assert.Equal(New Date(2027, 1, 5, 12, 0, 0), radek.Cells(3).Value)
+                     Assert.Equal({"FREZA", "LAKOVNA", "PILA", "VRTACKA"}, z.Vyber_uzke_misto.Items.Cast(Of String).OrderBy(Function(s) s))
+                     Assert.False(z.DB_open_button.Enabled)
+                     Assert.True(z.Create_matrix_button.Enabled)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Vybrat_builds_the_changeover_matrix_and_the_minimum_sequence()
+        Ui.Bezet(Sub()
+                     Program1.Otevrit_databazi()
+                     Assert.Empty(Program1.Vybrat("FREZA"))
+                     Dim z = Formy.Zakazky
+                     Dim matice = z.Serizovaci_tabulka
+                     Assert.Equal({"VYR-A", "VYR-B", "VYR-C", "VYR-D", "VYR-E"}, matice.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+                     Assert.Equal(5, matice.Rows.Count)
+                     Assert.Equal("VYR-C", matice.Rows(2).HeaderCell.Value)
+                     Assert.Equal(1.25F, matice.Rows(1).Cells(0).Value)
+                     Assert.Equal(0.25F, matice.Rows(2).Cells(0).Value)
+                     Assert.Null(matice.Rows(0).Cells(0).Value)
+
+                     Assert.Contains("VYR-C -> VYR-A -> VYR-E -> VYR-B -> VYR-D -> ", z.Poradi_zakazek_textbox.Text)
+                     Assert.Contains("Z003 -> Z001 -> Z004 -> Z006 -> Z002 -> Z005 -> ", z.Poradi_zakazek_textbox.Text)
+                     Assert.Contains("Celkový minimální přeseřizovací čas je 1,5 hodin.", z.Poradi_zakazek_textbox.Text)
+                     Assert.Equal({3, 1, 4, 6, 2, 5}, z.MinReseni)
+                     Assert.True(z.Optimalizace_button.Enabled)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Vybrat_without_a_bottleneck_asks_for_one()
+        Ui.Bezet(Sub()
+                     Program1.Otevrit_databazi()
+                     Assert.Equal({"Vyberte úzké místo!"}, Ui.Krok(Sub() Formy.Zakazky.Create_matrix_button.PerformClick()))
+                     Assert.Equal(0, Formy.Zakazky.Serizovaci_tabulka.Columns.Count)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Vybrat_with_eight_products_gives_the_warning_instead_of_a_sequence()
+        Ui.Bezet(Sub()
+                     Program1.Otevrit_databazi(Program1.Databaze_s("INSERT INTO ORDER001 VALUES ('Z007', 'VYR-F', 1, '2027-01-07 10:00:00', 0), ('Z008', 'VYR-G', 1, '2027-01-07 11:00:00', 0), ('Z009', 'VYR-X', 1, '2027-01-07 12:00:00', 0);"))
+                     Program1.Vybrat("FREZA")
+                     Assert.Equal(8, Formy.Zakazky.Serizovaci_tabulka.Columns.Count)
+                     Assert.StartsWith("POZOR, počet výrobků je příliš velký!", Formy.Zakazky.Poradi_zakazek_textbox.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Optimalizace_adds_production_and_due_hours_and_opens_the_window()
+        Ui.Bezet(Sub()
+                     Program1.Optimalizace_otevrit()
+                     Dim z = Formy.Zakazky
+                     Assert.Equal(7, z.Zakazky_tabulka.Columns.Count)
+                     ' Z001: VYR-A takes 0,5 + 1 + 0,5 + 0,25 h a piece, 4 pieces; due 8 h after the start.
+                     Assert.Equal(9.0F, z.Zakazky_tabulka.Rows(0).Cells(5).Value)
+                     Assert.Equal(8.0F, z.Zakazky_tabulka.Rows(0).Cells(6).Value)
+                     Assert.Equal(28.0F, z.Zakazky_tabulka.Rows(3).Cells(6).Value)
+                     Assert.True(Formy.Optimalizace.Visible)
+
+                     Assert.Equal(6, z.PocetZakazek)
+                     ' Bottleneck offsets: VYR-A enters FREZA after 0,5 h and leaves its second
+                     ' FREZA step after 2 h; VYR-C passes FREZA once, after 0,25 h.
+                     Dim a = z.ListZakazek(0), c = z.ListZakazek(2), b = z.ListZakazek(1)
+                     Assert.Equal({0, 2.0F, 8.0F}, {a.index_vyrobku, a.termin_zacatku, a.termin_konce})
+                     Assert.Equal({2, 2.0F, 2.0F, 12.0F}, {c.index_vyrobku, c.termin_zacatku, c.termin_konce, c.vyroba})
+                     Assert.Equal({1.0F, 6.0F}, {a.priorita, b.priorita})
+                 End Sub)
+    End Sub
+End Class
