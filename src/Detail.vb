@@ -274,6 +274,7 @@ Public Class Detail
             Rozdelit_retezec(Reseni)
         Catch ex As Exception
             MsgBox("CHYBA! Řešení musí být zadáno správně, viz nápověda.")
+            Exit Sub
         End Try
 
         Try
