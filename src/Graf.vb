@@ -423,9 +423,10 @@ Dalsi:
 
         ' The passes repeat until the row count equals the selected count, that is, until only
         ' selected rows remain. With no row selected, every row is removed. Only whole rows
-        ' selected via the row header count; selected cells alone do not.
+        ' selected via the row header count; selected cells alone do not. Each pass walks a copy
+        ' of the rows, because removing rows from the collection being walked is refused.
         Do
-            For Each radek_tabulky As DataGridViewRow In Tabulka_hodnot.Rows
+            For Each radek_tabulky As DataGridViewRow In Tabulka_hodnot.Rows.Cast(Of DataGridViewRow).ToList()
                 If Tabulka_hodnot.SelectedRows.Contains(radek_tabulky) = False Then
                     Tabulka_hodnot.Rows.Remove(radek_tabulky)
                 End If
@@ -436,10 +437,12 @@ Dalsi:
     Private Sub Odstraneni_oznacenych_radku()
         Dim limit_opakovani As Int16
         ' The target count is taken before anything is removed, because SelectedRows shrinks as
-        ' selected rows go and could no longer give it. Int16 caps it at 32767 rows.
+        ' selected rows go and could no longer give it. Int16 caps it at 32767 rows. Each pass
+        ' walks a copy of the rows, because removing rows from the collection being walked is
+        ' refused.
         limit_opakovani = Tabulka_hodnot.Rows.Count - Tabulka_hodnot.SelectedRows.Count
         Do
-            For Each radek_tabulky As DataGridViewRow In Tabulka_hodnot.Rows
+            For Each radek_tabulky As DataGridViewRow In Tabulka_hodnot.Rows.Cast(Of DataGridViewRow).ToList()
                 If Tabulka_hodnot.SelectedRows.Contains(radek_tabulky) Then
                     Tabulka_hodnot.Rows.Remove(radek_tabulky)
                 End If
