@@ -72,7 +72,6 @@ Public Class Form2
 
     Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Graf_only = False
         PrvniReseni = True
         Optim_only = False
 
@@ -592,8 +591,8 @@ dalsi_v_chaosu:
 
     Private Sub Graf_show_button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Graf_show_button.Click
 
-        ' Graf_only stays True afterwards. Later OK clicks therefore also only rebuild
-        ' Dynamicke_pole.
+        ' Graf_only stays True until the Optimalizace button clears it. Later OK clicks therefore
+        ' also only rebuild Dynamicke_pole.
         Graf_only = True
 
         ' Reuses the grid validation. zadani_hodnot False means a bad cell, and the chart is not
@@ -748,6 +747,7 @@ dalsi_v_chaosu:
 
     Private Sub Button_optimalizace_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_optimalizace.Click
         Optim_only = True
+        Graf_only = False
         Doba_termin_OK_Click(sender, e)
         If zadani_hodnot = False Then
             Exit Sub
@@ -846,8 +846,19 @@ dalsi_v_chaosu:
 
     Private Sub Vytvoreni_objektu_zakazek()
 
-        Dim index As Integer
+        Dim index, j As Integer
         Dim hodnota As Single
+        Dim obj_zakazky As Zakazky.Zakazky_objekt
+
+        ' Optimalizace and Detail read the orders from Zakazky, so they are handed on there. Each
+        ' order is its own product and keeps the machine for its whole production time; the
+        ' changeover goes in hours.
+        Zakazky.ListZakazek.Clear()
+        Zakazky.Zakazky_tabulka.Columns.Clear()
+        Zakazky.Serizovaci_tabulka.Columns.Clear()
+        Zakazky.Zakazky_tabulka.Columns.Add("jmeno", "Zakázka")
+        Zakazky.PocetZakazek = Pocet_zakazek
+        ReDim Zakazky.MinReseni(Pocet_zakazek - 1)
 
         For index = 0 To Pocet_zakazek - 1
             pole_zakazek(index).jmeno = index + 1
@@ -858,7 +869,24 @@ dalsi_v_chaosu:
             ' 2.
             hodnota = pole_zakazek(index).vyrobni_doba - pole_zakazek(index).termin
             pole_zakazek(index).rozdil = hodnota
+
+            obj_zakazky = New Zakazky.Zakazky_objekt With {.id = index, .id_zakazky = DobaVyroby.Rows(index).Cells(0).Value, .id_vyrobku = CStr(index + 1), .index_vyrobku = index,
+                .termin = Termin_zakazky(index), .vyroba = Vyroba_zakazky(index), .termin_konce = Vyroba_zakazky(index), .priorita = 1}
+            Zakazky.ListZakazek.Add(obj_zakazky)
+            Zakazky.Zakazky_tabulka.Rows.Add()
+            Zakazky.Zakazky_tabulka.Rows(index).Cells(0).Value = obj_zakazky.id_zakazky
+            Zakazky.Serizovaci_tabulka.Columns.Add(CStr(index + 1), CStr(index + 1))
+            ' The sequence with the least changeover: the full search below 8 orders, else the
+            ' greedy path.
+            Zakazky.MinReseni(index) = If(Pocet_zakazek < 8, pom_pole(index + 1), PPole(index))
         Next
+        For index = 0 To Pocet_zakazek - 1
+            Zakazky.Serizovaci_tabulka.Rows.Add()
+            For j = 0 To Pocet_zakazek - 1
+                Zakazky.Serizovaci_tabulka.Rows(index).Cells(j).Value = Uzke_misto.MaticePreserizeni(index, j) / 60
+            Next
+        Next
+        Zakazky.min = If(Pocet_zakazek < 8, min, Soucet_preserizeni_min) / 60
 
     End Sub
 
