@@ -1,7 +1,7 @@
 Public Class DetailTests
 
     ''' <summary>O1, O2 and D1: one saved solution, then Detail opened from Optimalizace.</summary>
-    Private Shared Function Otevrit_detail() As Bottlenec.Detail
+    Friend Shared Function Otevrit_detail() As Bottlenec.Detail
         Program1.Optimalizace_otevrit()
         Formy.Optimalizace.Start_optim.PerformClick()
         Formy.Optimalizace.Button_save_best.PerformClick()
@@ -66,19 +66,6 @@ Public Class DetailTests
                      Assert.StartsWith("CHYBA! ", Assert.Single(zpravy))
                      Assert.Equal(2, d.DetailReseni.Columns.Count)
                      Assert.Equal(2, d.Graf_reseni.Series("Zpoždění zakázky Z001 [h]").Points.Count)
-                 End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub Help_menu_in_Detail_opens_its_help_text()
-        Ui.Bezet(Sub()
-                     Dim d = Otevrit_detail()
-                     d.NápovědaToolStripMenuItem.PerformClick()
-                     Dim napoveda = Formy.Help_Detail
-                     Assert.True(napoveda.Visible)
-                     Assert.Contains("1-2-3-4", napoveda.Label1.Text)
-                     napoveda.Button1.PerformClick()
-                     Assert.True(napoveda.IsDisposed)
                  End Sub)
     End Sub
 End Class

@@ -89,6 +89,16 @@ Friend Module Ui
         Return zpravy
     End Function
 
+    ''' <summary>A menu item opens a window holding text in Label1, and its Button1 closes it.</summary>
+    Public Sub Overit_okno(menu As ToolStripMenuItem, okno As Func(Of Form), text As String)
+        menu.PerformClick()
+        Dim otevrene = okno()
+        Assert.True(otevrene.Visible)
+        Assert.Contains(text, otevrene.Controls("Label1").Text)
+        CType(otevrene.Controls("Button1"), Button).PerformClick()
+        Assert.True(otevrene.IsDisposed)
+    End Sub
+
     Private Function Pole(objekt As Object, jmeno As String) As Object
         Dim typ = objekt.GetType()
         Do
