@@ -72,6 +72,7 @@ Public Class Form2
 
     Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
+        Graf_only = False
         PrvniReseni = True
         Optim_only = False
 

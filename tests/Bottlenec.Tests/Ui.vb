@@ -31,24 +31,26 @@ Friend Module Ui
         Return vlakno
     End Function
 
-    ''' <summary>Runs a test on the UI thread after closing every form that an earlier test left.</summary>
+    ''' <summary>
+    ''' Runs a test on the UI thread after closing every form that an earlier test left. A test
+    ''' that has not ended within a minute waits on a modal window that nothing answers.
+    ''' </summary>
     Public Sub Bezet(test As Action)
         Dim chyba As Exception = Nothing
-        Using hotovo As New ManualResetEventSlim
-            Fronta.Add(Sub()
-                           Try
-                               For Each vlastnost In GetType(Bottlenec.My.MyProject.MyForms).GetProperties()
-                                   vlastnost.SetValue(Formy, Nothing)
-                               Next
-                               test()
-                           Catch ex As Exception
-                               chyba = ex
-                           Finally
-                               hotovo.Set()
-                           End Try
-                       End Sub)
-            hotovo.Wait()
-        End Using
+        Dim hotovo As New ManualResetEventSlim
+        Fronta.Add(Sub()
+                       Try
+                           For Each vlastnost In GetType(Bottlenec.My.MyProject.MyForms).GetProperties()
+                               vlastnost.SetValue(Formy, Nothing)
+                           Next
+                           test()
+                       Catch ex As Exception
+                           chyba = ex
+                       Finally
+                           hotovo.Set()
+                       End Try
+                   End Sub)
+        If Not hotovo.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("A modal window is left open.")
         If chyba IsNot Nothing Then ExceptionDispatchInfo.Capture(chyba).Throw()
     End Sub
 
