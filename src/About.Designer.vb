@@ -34,7 +34,7 @@ Partial Class About
         Me.Label1.MaximumSize = New System.Drawing.Size(400, 200)
         Me.Label1.Name = "Label1"
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Bottlenec" & Environment.NewLine & Environment.NewLine & "Program řadí výrobní zakázky na úzkém místě výroby tak, aby byl co nejmenší celkový přeseřizovací čas i zpoždění zakázek."
+        Me.Label1.Text = "Bottlenec" & Environment.NewLine & Environment.NewLine & "Program řadí výrobní zakázky na úzkém místě výroby tak," & Environment.NewLine & "aby byl co nejmenší celkový přeseřizovací čas" & Environment.NewLine & "i zpoždění zakázek."
         '
         'Button1
         '

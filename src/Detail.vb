@@ -100,29 +100,32 @@ Public Class Detail
 
         '-----------------------------------------------------------------------
         'Nyni do posledního sloupce minimálního řešení
-        jmeno_kombinace = Vytvorit_jmeno(Zakazky.MinReseni)
+        ' From 8 products Zakazky finds no minimum-changeover solution, so there is no column for it.
+        If Zakazky.MinReseni IsNot Nothing Then
+            jmeno_kombinace = Vytvorit_jmeno(Zakazky.MinReseni)
 
-        DetailReseni.Columns.Add("Jmeno", "Minimální přeseřízení" & Environment.NewLine & " Kombinace" & Environment.NewLine & jmeno_kombinace)
-        ' This index equals the number of best solutions because their columns were added first.
-        DetailReseni.Columns.Item(pocet_reseni).Width = 150
+            DetailReseni.Columns.Add("Jmeno", "Minimální přeseřízení" & Environment.NewLine & " Kombinace" & Environment.NewLine & jmeno_kombinace)
+            ' This index equals the number of best solutions because their columns were added first.
+            DetailReseni.Columns.Item(pocet_reseni).Width = 150
 
-        ' Must run before the rows below, which read the arrays it fills.
-        Spocitat_zpozdeni(Zakazky.MinReseni)
+            ' Must run before the rows below, which read the arrays it fills.
+            Spocitat_zpozdeni(Zakazky.MinReseni)
 
-        DetailReseni.Rows(0).Cells(pocet_reseni).Value = Optimalizace.Spocitat_hodnotu_kritfce(Zakazky.MinReseni)
-        ' The changeover time is taken from Zakazky.min, not recomputed from MinReseni.
-        DetailReseni.Rows(1).Cells(pocet_reseni).Value = Zakazky.min
-        DetailReseni.Rows(2).Cells(pocet_reseni).Value = Optimalizace.Spocitat_celkove_zpozdeni(Zakazky.MinReseni)
+            DetailReseni.Rows(0).Cells(pocet_reseni).Value = Optimalizace.Spocitat_hodnotu_kritfce(Zakazky.MinReseni)
+            ' The changeover time is taken from Zakazky.min, not recomputed from MinReseni.
+            DetailReseni.Rows(1).Cells(pocet_reseni).Value = Zakazky.min
+            DetailReseni.Rows(2).Cells(pocet_reseni).Value = Optimalizace.Spocitat_celkove_zpozdeni(Zakazky.MinReseni)
 
-        For i = 0 To pocetzakazek - 1
-            DetailReseni.Rows(4 + (Zakazky.MinReseni(i) - 1) * 4).Cells(pocet_reseni).Value = datum.AddHours(zacatek(i))
-            DetailReseni.Rows(5 + (Zakazky.MinReseni(i) - 1) * 4).Cells(pocet_reseni).Value = datum.AddHours(Konec(i))
-            DetailReseni.Rows(6 + (Zakazky.MinReseni(i) - 1) * 4).Cells(pocet_reseni).Value = datum.AddHours(termin(i))
-            DetailReseni.Rows(7 + (Zakazky.MinReseni(i) - 1) * 4).Cells(pocet_reseni).Value = zpozdeni(i)
-        Next
+            For i = 0 To pocetzakazek - 1
+                DetailReseni.Rows(4 + (Zakazky.MinReseni(i) - 1) * 4).Cells(pocet_reseni).Value = datum.AddHours(zacatek(i))
+                DetailReseni.Rows(5 + (Zakazky.MinReseni(i) - 1) * 4).Cells(pocet_reseni).Value = datum.AddHours(Konec(i))
+                DetailReseni.Rows(6 + (Zakazky.MinReseni(i) - 1) * 4).Cells(pocet_reseni).Value = datum.AddHours(termin(i))
+                DetailReseni.Rows(7 + (Zakazky.MinReseni(i) - 1) * 4).Cells(pocet_reseni).Value = zpozdeni(i)
+            Next
 
 
-        DetailReseni.Rows(3).Cells(pocet_reseni).Value = celkova_doba_vyroby
+            DetailReseni.Rows(3).Cells(pocet_reseni).Value = celkova_doba_vyroby
+        End If
 
         Vykreslit_graf()
 

@@ -85,6 +85,9 @@ Public Class Form2
             rozmer = Faktorial(Uzke_misto.PocetZakazek)
             ReDim Pole_vysledku(rozmer - 1, Uzke_misto.PocetZakazek)
             ReDim Dynamicke_pole(rozmer - 1, Uzke_misto.PocetZakazek)
+        Else
+            ' Graf reads Dynamicke_pole, so from 8 orders it is not offered.
+            Graf_show_button.Enabled = False
         End If
 
         ' Vypocet_minzpozdeni adds the first total onto minimum, so it must be zero before that
@@ -859,6 +862,7 @@ dalsi_v_chaosu:
         Zakazky.Serizovaci_tabulka.Columns.Clear()
         Zakazky.Zakazky_tabulka.Columns.Add("jmeno", "Zakázka")
         Zakazky.PocetZakazek = Pocet_zakazek
+        Zakazky.Zacatek_prace = Zakazky.Datum_zacatku.Value
         ReDim Zakazky.MinReseni(Pocet_zakazek - 1)
 
         For index = 0 To Pocet_zakazek - 1

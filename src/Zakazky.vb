@@ -164,6 +164,9 @@ Public Class Zakazky
         Else
             'Vytvoření pole výrobků
             Zdroj = Vyber_uzke_misto.SelectedItem.ToString() 'Uloží vybraný zdroj
+            ' Each choice builds the matrix and the text afresh.
+            Serizovaci_tabulka.Columns.Clear()
+            txtOutput = ""
 
             m = 0
             For i = 0 To Zakazky_tabulka.Rows.Count - 1
@@ -410,10 +413,9 @@ Public Class Zakazky
 
                 If odstraneno(i, 3) = Zdroj Then 'Vyhledání procesu stroje (úzkého místa v cestě)
                     If j = 0 Then
-                        utez(j, 1) = Spocitat_dobu_vyroby_vyrobku - pomft
-                    Else
-                        utez(j, 1) = Spocitat_dobu_vyroby_vyrobku
+                        usek1 = Spocitat_dobu_vyroby_vyrobku - pomft
                     End If
+                    utez(j, 1) = Spocitat_dobu_vyroby_vyrobku
 
                     utez(j, 0) = i
                     j += 1
@@ -426,7 +428,6 @@ Public Class Zakazky
             i += 1
 
         Loop Until radek = " "
-        usek1 = utez(0, 1)
         usek2 = utez(j - 1, 1)
         connection.Close()
         reader.Close()
@@ -435,18 +436,22 @@ Public Class Zakazky
     Private Sub Vytvorit_objekty_zakazek()
         Dim k, priorita As Integer
         Dim obj_zakazky As Zakazky_objekt = New Zakazky_objekt
-        ' These become columns 5 and 6, after the five order columns loaded from the database.
-        Zakazky_tabulka.Columns.Add("vyroba", "Doba Vyroby [h]")
-        Zakazky_tabulka.Columns.Add("termin", "Termín Vyroby [h]")
+        ' These become columns 5 and 6, after the five order columns loaded from the database. A
+        ' second click fills them and the orders afresh.
+        ListZakazek.Clear()
+        If Not Zakazky_tabulka.Columns.Contains("vyroba") Then
+            Zakazky_tabulka.Columns.Add("vyroba", "Doba Vyroby [h]")
+            Zakazky_tabulka.Columns.Add("termin", "Termín Vyroby [h]")
+        End If
         PocetZakazek = Zakazky_tabulka.Rows.Count
         Dim termin As Date
         For k = 0 To Zakazky_tabulka.Rows.Count - 1 'převod zakázky na třídu
             Try
                 ' Two day-month-year layouts are tried, with and without spaces after the dots. A
                 ' value matching neither throws.
-                termin = DateTime.ParseExact(Zakazky_tabulka.Rows(k).Cells(3).Value, "dd. M. yyyy HH:mm:ss", Nothing)
+                termin = DateTime.ParseExact(Zakazky_tabulka.Rows(k).Cells(3).Value, "d. M. yyyy H:mm:ss", Nothing)
             Catch ex As Exception
-                termin = DateTime.ParseExact(Zakazky_tabulka.Rows(k).Cells(3).Value, "dd.M.yyyy HH:mm:ss", Nothing)
+                termin = DateTime.ParseExact(Zakazky_tabulka.Rows(k).Cells(3).Value, "d.M.yyyy H:mm:ss", Nothing)
 
             End Try
             obj_zakazky.id = k

@@ -23,20 +23,20 @@ Public Class DetailTests
 
                      ' The minimum-changeover column, 3-1-4-6-2-5 from 5. 1. 2027 6:00.
                      Assert.Contains("3-1-4-6-2-5", tabulka.Columns(1).HeaderText)
-                     Assert.Equal({1.5F, 138.25F, 29.0F}, {tabulka.Rows(1).Cells(1).Value, tabulka.Rows(2).Cells(1).Value, tabulka.Rows(3).Cells(1).Value})
+                     Assert.Equal({1.5F, 218.25F, 39.0F}, {tabulka.Rows(1).Cells(1).Value, tabulka.Rows(2).Cells(1).Value, tabulka.Rows(3).Cells(1).Value})
                      Assert.Equal("Z002" & Environment.NewLine & "Začátek práce", tabulka.Rows(8).HeaderCell.Value)
-                     ' Z002: starts after 17 h, takes 9 h, is due at 12:00 and 20 h late.
-                     Assert.Equal(New Date(2027, 1, 5, 23, 0, 0), tabulka.Rows(8).Cells(1).Value)
-                     Assert.Equal(New Date(2027, 1, 6, 8, 0, 0), tabulka.Rows(9).Cells(1).Value)
+                     ' Z002: starts after 27 h, takes 9 h, is due at 12:00 and 30 h late.
+                     Assert.Equal(New Date(2027, 1, 6, 9, 0, 0), tabulka.Rows(8).Cells(1).Value)
+                     Assert.Equal(New Date(2027, 1, 6, 18, 0, 0), tabulka.Rows(9).Cells(1).Value)
                      Assert.Equal(New Date(2027, 1, 5, 12, 0, 0), tabulka.Rows(10).Cells(1).Value)
-                     Assert.Equal(20.0F, tabulka.Rows(11).Cells(1).Value)
-                     ' Z001 starts a quarter of an hour in, after the changeover from VYR-C.
-                     Assert.Equal(New Date(2027, 1, 5, 6, 15, 0), tabulka.Rows(4).Cells(1).Value)
+                     Assert.Equal(30.0F, tabulka.Rows(11).Cells(1).Value)
+                     ' Z001 starts once Z003 has held FREZA for 10 h and VYR-C is changed over to VYR-A.
+                     Assert.Equal(New Date(2027, 1, 5, 16, 15, 0), tabulka.Rows(4).Cells(1).Value)
 
                      Dim serie = d.Graf_reseni.Series
                      Assert.Equal(7, serie.Count)
                      Assert.Equal(1.5, serie("Celkový přeseřizovací čas [h]").Points(1).YValues(0))
-                     Assert.Equal(20.0, serie("Zpoždění zakázky Z002 [h]").Points(1).YValues(0))
+                     Assert.Equal(30.0, serie("Zpoždění zakázky Z002 [h]").Points(1).YValues(0))
                  End Sub)
     End Sub
 

@@ -31,7 +31,7 @@ Public Class Form2OptimalizaceTests
                      ' The least changeover, 2-3-1: order 1 starts after 3 h + 15 min + 1 h + 20 min.
                      Assert.Contains("2-3-1", d.DetailReseni.Columns(1).HeaderText)
                      Assert.Equal(35 / 60, CSng(d.DetailReseni.Rows(1).Cells(1).Value), 4)
-                     Assert.Equal(4.5833, (CDate(d.DetailReseni.Rows(4).Cells(1).Value) - Date.MinValue).TotalHours, 3)
+                     Assert.Equal(4.5833, (CDate(d.DetailReseni.Rows(4).Cells(1).Value) - Formy.Zakazky.Datum_zacatku.Value).TotalHours, 3)
                      Assert.Equal(2.5833, CSng(d.DetailReseni.Rows(7).Cells(1).Value), 3)
                      Assert.Equal(2, d.Graf_reseni.Series("Zpoždění zakázky Zakázka číslo 3 [h]").Points.Count)
                  End Sub)

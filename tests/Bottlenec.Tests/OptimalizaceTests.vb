@@ -32,17 +32,15 @@ Public Class OptimalizaceTests
                      Dim o = Formy.Optimalizace
                      Dim poradi = {3, 1, 4, 6, 2, 5}
                      o.Start_optim.PerformClick()
-                     ' Delays along 3-1-4-6-2-5: 0; 1,25; -16,25; -14,75; 20 (priority 2, weight 6); 17.
+                     ' Delays along 3-1-4-6-2-5: 0; 11,25; -5,25; -4,75; 30 (priority 2, weight 6); 27.
+                     ' Z003 holds FREZA for 10 h, from 0,25 h to 1,5 h of each piece.
                      Assert.Equal(1.5F, o.Spocitat_dobu_preserizeni(poradi))
-                     Assert.Equal(138.25F, o.Spocitat_celkove_zpozdeni(poradi))
-                     Assert.Equal(0.1 * 1.5 + 0.9 * 138.25, o.Spocitat_hodnotu_kritfce(poradi), 3)
+                     Assert.Equal(218.25F, o.Spocitat_celkove_zpozdeni(poradi))
+                     Assert.Equal(0.1 * 1.5 + 0.9 * 218.25, o.Spocitat_hodnotu_kritfce(poradi), 3)
                      ' A delay below the tolerance adds nothing; one at or above it adds in full.
-                     o.Tolerance_textbox.Text = "2"
+                     o.Tolerance_textbox.Text = "27"
                      o.Start_optim.PerformClick()
-                     Assert.Equal(137.0F, o.Spocitat_celkove_zpozdeni(poradi))
-                     o.Tolerance_textbox.Text = "20"
-                     o.Start_optim.PerformClick()
-                     Assert.Equal(120.0F, o.Spocitat_celkove_zpozdeni(poradi))
+                     Assert.Equal(207.0F, o.Spocitat_celkove_zpozdeni(poradi))
                  End Sub)
     End Sub
 

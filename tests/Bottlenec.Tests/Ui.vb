@@ -91,12 +91,19 @@ Friend Module Ui
         Return zpravy
     End Function
 
-    ''' <summary>A menu item opens a window holding text in Label1, and its Button1 closes it.</summary>
+    ''' <summary>
+    ''' A menu item opens a window holding text in Label1, every line of it shown whole, and its Button1
+    ''' closes it.
+    ''' </summary>
     Public Sub Overit_okno(menu As ToolStripMenuItem, okno As Func(Of Form), text As String)
         menu.PerformClick()
         Dim otevrene = okno()
         Assert.True(otevrene.Visible)
-        Assert.Contains(text, otevrene.Controls("Label1").Text)
+        Dim popisek = otevrene.Controls("Label1")
+        Assert.Contains(text, popisek.Text)
+        For Each radek In popisek.Text.Split({vbCrLf, vbLf}, StringSplitOptions.None)
+            Assert.InRange(TextRenderer.MeasureText(radek, popisek.Font, Drawing.Size.Empty, TextFormatFlags.NoPadding).Width, 0, popisek.Width)
+        Next
         CType(otevrene.Controls("Button1"), Button).PerformClick()
         Assert.True(otevrene.IsDisposed)
     End Sub

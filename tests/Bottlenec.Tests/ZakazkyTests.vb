@@ -42,6 +42,15 @@ Public Class ZakazkyTests
                      Assert.Contains("Celkový minimální přeseřizovací čas je 1,5 hodin.", z.Poradi_zakazek_textbox.Text)
                      Assert.Equal({3, 1, 4, 6, 2, 5}, z.MinReseni)
                      Assert.True(z.Optimalizace_button.Enabled)
+
+                     ' Another bottleneck builds them afresh: PILA changes over only between VYR-A and VYR-C.
+                     Program1.Vybrat("PILA")
+                     Assert.Equal(5, matice.Columns.Count)
+                     Assert.Equal(5, matice.Rows.Count)
+                     Assert.Null(matice.Rows(1).Cells(0).Value)
+                     Assert.Equal(0.5F, matice.Rows(0).Cells(2).Value)
+                     Assert.StartsWith("Idealní pořadí výrobků je: " & Environment.NewLine & "VYR-A -> VYR-B -> VYR-C", z.Poradi_zakazek_textbox.Text)
+                     Assert.EndsWith("Celkový minimální přeseřizovací čas je 0 hodin." & Environment.NewLine, z.Poradi_zakazek_textbox.Text)
                  End Sub)
     End Sub
 
@@ -55,12 +64,19 @@ Public Class ZakazkyTests
     End Sub
 
     <Fact>
-    Public Sub Vybrat_with_eight_products_gives_the_warning_instead_of_a_sequence()
+    Public Sub Eight_products_give_the_warning_and_Detail_without_a_minimum_changeover_column()
         Ui.Bezet(Sub()
-                     Program1.Otevrit_databazi(Program1.Databaze_s("INSERT INTO ORDER001 VALUES ('Z007', 'VYR-F', 1, '2027-01-07 10:00:00', 0), ('Z008', 'VYR-G', 1, '2027-01-07 11:00:00', 0), ('Z009', 'VYR-X', 1, '2027-01-07 12:00:00', 0);"))
+                     Program1.Otevrit_databazi(Program1.Databaze_s("INSERT INTO ORDER001 VALUES ('Z007', 'VYR-F', 1, '2027-01-07 10:00:00', 0), ('Z008', 'VYR-G', 1, '2027-01-07 11:00:00', 0), ('Z009', 'VYR-X', 1, '2027-01-07 12:00:00', 0); INSERT INTO PART001 VALUES ('VYR-F', 'PP-X'), ('VYR-G', 'PP-X');"))
                      Program1.Vybrat("FREZA")
                      Assert.Equal(8, Formy.Zakazky.Serizovaci_tabulka.Columns.Count)
                      Assert.StartsWith("POZOR, počet výrobků je příliš velký!", Formy.Zakazky.Poradi_zakazek_textbox.Text)
+
+                     Formy.Zakazky.Optimalizace_button.PerformClick()
+                     Formy.Optimalizace.Start_optim.PerformClick()
+                     Formy.Optimalizace.Button_save_best.PerformClick()
+                     Formy.Optimalizace.ShowDetail_button.PerformClick()
+                     Assert.Equal(1, Formy.Detail.DetailReseni.Columns.Count)
+                     Assert.Equal(4 + 9 * 4, Formy.Detail.DetailReseni.Rows.Count)
                  End Sub)
     End Sub
 
@@ -73,16 +89,24 @@ Public Class ZakazkyTests
                      ' Z001: VYR-A takes 0,5 + 1 + 0,5 + 0,25 h a piece, 4 pieces; due 8 h after the start.
                      Assert.Equal(9.0F, z.Zakazky_tabulka.Rows(0).Cells(5).Value)
                      Assert.Equal(8.0F, z.Zakazky_tabulka.Rows(0).Cells(6).Value)
-                     Assert.Equal(28.0F, z.Zakazky_tabulka.Rows(3).Cells(6).Value)
+                     ' Z004 is due at 9:00, 27 h after the start.
+                     Assert.Equal(27.0F, z.Zakazky_tabulka.Rows(3).Cells(6).Value)
                      Assert.True(Formy.Optimalizace.Visible)
 
                      Assert.Equal(6, z.PocetZakazek)
                      ' Bottleneck offsets: VYR-A enters FREZA after 0,5 h and leaves its second
-                     ' FREZA step after 2 h; VYR-C passes FREZA once, after 0,25 h.
+                     ' FREZA step after 2 h; VYR-C passes FREZA once, from 0,25 h to 1,5 h.
                      Dim a = z.ListZakazek(0), c = z.ListZakazek(2), b = z.ListZakazek(1)
                      Assert.Equal({0, 2.0F, 8.0F}, {a.index_vyrobku, a.termin_zacatku, a.termin_konce})
-                     Assert.Equal({2, 2.0F, 2.0F, 12.0F}, {c.index_vyrobku, c.termin_zacatku, c.termin_konce, c.vyroba})
+                     Assert.Equal({2, 2.0F, 12.0F, 12.0F}, {c.index_vyrobku, c.termin_zacatku, c.termin_konce, c.vyroba})
                      Assert.Equal({1.0F, 6.0F}, {a.priorita, b.priorita})
+
+                     ' A second click, an hour earlier, builds the hours and the orders afresh.
+                     z.Datum_zacatku.Value = Program1.Zacatek.AddHours(-1)
+                     z.Optimalizace_button.PerformClick()
+                     Assert.Equal(7, z.Zakazky_tabulka.Columns.Count)
+                     Assert.Equal(6, z.ListZakazek.Count)
+                     Assert.Equal({9.0F, 9.0F}, {z.ListZakazek(0).termin, z.Zakazky_tabulka.Rows(0).Cells(6).Value})
                  End Sub)
     End Sub
 End Class
