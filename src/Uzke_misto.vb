@@ -22,6 +22,7 @@ Public Class Uzke_misto
         If IsNumeric(PocDruhZak.Text) Then
             PocetZakazek = Convert.ToInt16(PocDruhZak.Text)
             MaticeReady_Button.Enabled = True
+            Matice1.Columns.Clear()
 
             For iterator = 1 To PocetZakazek
                 Matice1.Columns.Add("Sloupec" & iterator, "Na " & iterator & ". výrobek [min]")
