@@ -134,13 +134,15 @@ Public Class Detail
 
 
     Private Sub Rozdelit_retezec(retezec As String)
-        ' Sized to the order count: more pieces than orders throw, fewer leave trailing zeros.
+        ' Sized to the order count: more pieces than orders throw, and so does a repeated number;
+        ' fewer pieces leave trailing zeros.
         ReDim jmeno(pocetzakazek - 1)
         Dim kousek() As String = Split(retezec, "-")
 
         For i = 0 To kousek.Length - 1
             ' Non-numeric or empty pieces throw here; spaces around a number are accepted.
             jmeno(i) = Convert.ToInt16(kousek(i))
+            If Array.IndexOf(jmeno, jmeno(i)) < i Then Throw New FormatException()
 
         Next
 
@@ -314,8 +316,6 @@ Public Class Detail
             DetailReseni.Rows(4 + (reseni(i) - 1) * 4).Cells(pocetsl).Value = datum.AddHours(zacatek(i))
             DetailReseni.Rows(5 + (reseni(i) - 1) * 4).Cells(pocetsl).Value = datum.AddHours(Konec(i))
             DetailReseni.Rows(6 + (reseni(i) - 1) * 4).Cells(pocetsl).Value = datum.AddHours(termin(i))
-            ' A repeated order number is not rejected. That order's rows are written twice and the
-            ' cells of the missing order stay empty.
             DetailReseni.Rows(7 + (reseni(i) - 1) * 4).Cells(pocetsl).Value = zpozdeni(i)
         Next
         Vykreslit_graf()

@@ -126,8 +126,8 @@ Public Class Form2
 
         Else       'ptouze pro ucely testovani
 
-            ' From 8 orders on, a nearest-neighbour path is built instead, and pom_pole stays
-            ' unset.
+            ' From 8 orders on, a nearest-neighbour path is built instead, and it goes into
+            ' pom_pole.
             Spocitat_nejkratsi_preserizeni()
             Usporadat_TSP_pole()
 
@@ -135,6 +135,7 @@ Public Class Form2
 
             For i = 0 To Uzke_misto.PocetZakazek - 1    'poradi zakazek
                 txtOutput += CStr(PPole(i)) & " "
+                pom_pole(i + 1) = PPole(i)
             Next
 
         End If
@@ -373,7 +374,7 @@ dalsi_v_poradi:
                 ' The matrix is in minutes and production times are in hours, so 30 min adds 0.5.
                 preserizeni = Uzke_misto.MaticePreserizeni(pom_pole(jmeno - 1) - 1, pom_pole(jmeno) - 1) / 60
             End If
-            ' Cumulative completion time in hours. It needs pom_pole from the exhaustive search.
+            ' Cumulative completion time in hours, along the sequence that Min_cas put in pom_pole.
             vyhotoveni += preserizeni + Vyroba_zakazky(pom_pole(jmeno) - 1)
             absolutni_cas = vyhotoveni
             If absolutni_cas > Termin_zakazky(pom_pole(jmeno) - 1) Then
@@ -429,7 +430,9 @@ dalsi_v_poradi:
     End Sub
 
     Private Sub NovePoradiZakazek(ByVal index As Integer)
-        Dim cas, minimalni_cas As Single
+        Dim cas As Single
+        ' The best finish so far is one value for every recursive call; PrvniReseni sets it first.
+        Static minimalni_cas As Single
 
         Do
             Vysledne_pole(index + 1) = 1
@@ -505,14 +508,13 @@ dalsi_v_chaosu:
                 preserizeni = Uzke_misto.MaticePreserizeni(pom_pole(i - 1) - 1, pom_pole(i) - 1) / 60
             End If
             vyhotoveni += preserizeni + Vyroba_zakazky(pom_pole(i) - 1)
-            ' Dividing by the daily machine hours turns hours into days. Example: 20 h at 8 h/day
-            ' is 2.5 days.
-            absolutni_cas = vyhotoveni / prace_stroje
-            txtOutput += Environment.NewLine & pom_pole(i) & ". zakázka hotová za " & absolutni_cas & " dne, požadována " & Termin_zakazky(pom_pole(i) - 1) & " den"
+            ' Completion and due date are both in hours.
+            absolutni_cas = vyhotoveni
+            txtOutput += Environment.NewLine & pom_pole(i) & ". zakázka hotová za " & absolutni_cas & " h, požadována " & Termin_zakazky(pom_pole(i) - 1) & " h"
 
             If absolutni_cas > Termin_zakazky(pom_pole(i) - 1) Then
                 zpozdeni = absolutni_cas - Termin_zakazky(pom_pole(i) - 1)
-                txtOutput += " , zpoždění " & CStr(zpozdeni) & " dne"
+                txtOutput += " , zpoždění " & CStr(zpozdeni) & " h"
             End If
         Next
     End Sub
@@ -561,11 +563,12 @@ dalsi_v_chaosu:
 
                     'Kontrola, kam ten for az do kolika ide u vsech zakazek
                     If FirstTime Then
-                        ' The first permutation only sets the bound. pom_pole is written when a
-                        ' later one is equal or lower.
+                        ' The first permutation sets the bound and is kept until a later one is
+                        ' equal or lower.
                         FirstTime = False
                         For a = 1 To Uzke_misto.PocetZakazek
                             minimum += zpozdeni_zakazek(Vysledne_pole(a))
+                            pom_pole(a) = Vysledne_pole(a)
                         Next
                     Else
                         For a = 1 To Uzke_misto.PocetZakazek
@@ -595,13 +598,13 @@ dalsi_v_chaosu:
 
     Private Sub Graf_show_button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Graf_show_button.Click
 
-        ' Graf_only stays True until the Optimalizace button clears it. Later OK clicks therefore
-        ' also only rebuild Dynamicke_pole.
+        ' Graf_only holds for this read only, so a later OK click checks the deadlines again.
         Graf_only = True
 
         ' Reuses the grid validation. zadani_hodnot False means a bad cell, and the chart is not
         ' shown.
         Doba_termin_OK_Click(sender, e)
+        Graf_only = False
         If zadani_hodnot = False Then
             Exit Sub
         End If
@@ -753,6 +756,7 @@ dalsi_v_chaosu:
         Optim_only = True
         Graf_only = False
         Doba_termin_OK_Click(sender, e)
+        Optim_only = False
         If zadani_hodnot = False Then
             Exit Sub
         End If

@@ -435,9 +435,9 @@ Dalsi:
         Pocet_radku_label.Text = "Zobrazeno " & Tabulka_hodnot.Rows.Count & " řádků"
     End Sub
     Private Sub Odstraneni_oznacenych_radku()
-        Dim limit_opakovani As Int16
+        Dim limit_opakovani As Integer
         ' The target count is taken before anything is removed, because SelectedRows shrinks as
-        ' selected rows go and could no longer give it. Int16 caps it at 32767 rows. Each pass
+        ' selected rows go and could no longer give it. Each pass
         ' walks a copy of the rows, because removing rows from the collection being walked is
         ' refused.
         limit_opakovani = Tabulka_hodnot.Rows.Count - Tabulka_hodnot.SelectedRows.Count
@@ -454,9 +454,13 @@ Dalsi:
 
     Private Sub tolerance_button_mark_Click(sender As Object, e As EventArgs) Handles tolerance_button_mark.Click
 
-        ' The text is parsed before the table is cleared, so text that is not a number throws here
-        ' and leaves the table as it was. The decimal separator follows the current culture. The
-        ' tolerance is compared with delays in hours.
+        ' The text is checked before the table is cleared, so text that is not a number gives a
+        ' message and leaves the table as it was. The decimal separator follows the current
+        ' culture. The tolerance is compared with delays in hours.
+        If Not IsNumeric(Tolerance_txtbox.Text) Then
+            MsgBox("Neplatná hodnota!")
+            Exit Sub
+        End If
         Tolerance = Convert.ToSingle(Tolerance_txtbox.Text)
 
         ' Both rows and columns are cleared because every fill method adds its own columns and
@@ -477,6 +481,10 @@ Dalsi:
 
     Private Sub tolerance_button_delete_Click(sender As Object, e As EventArgs) Handles tolerance_button_delete.Click
 
+        If Not IsNumeric(Tolerance_txtbox.Text) Then
+            MsgBox("Neplatná hodnota!")
+            Exit Sub
+        End If
         Tolerance = Convert.ToSingle(Tolerance_txtbox.Text)
 
         Tabulka_hodnot.Rows.Clear()

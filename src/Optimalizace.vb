@@ -251,13 +251,12 @@ Public Class Optimalizace
 
 
         ' The segment start is 0 to PocetZakazek-4 and its end is start+2 to PocetZakazek-1,
-        ' redrawn until the length is at most CInt(PocetZakazek/2). For 10 jobs that is 2 to 5
-        ' positions. With fewer than three jobs Random.Next gets a maximum below its minimum and
-        ' throws.
-        IndexZacatku = RandomNumber(0, PocetZakazek - 3)
+        ' redrawn until the length is at most CInt(PocetZakazek/2), but at least 2. For 10 jobs
+        ' that is 2 to 5 positions. With two jobs the segment is the whole sequence.
+        IndexZacatku = RandomNumber(0, Math.Max(PocetZakazek - 3, 0))
         Do
             indexKonce = RandomNumber(IndexZacatku + 2, PocetZakazek)
-        Loop While indexKonce - IndexZacatku > CInt(PocetZakazek / 2)
+        Loop While indexKonce - IndexZacatku > Math.Max(CInt(PocetZakazek / 2), 2)
 
         ReDim potomek1(PocetZakazek - 1)
         ReDim potomek2(PocetZakazek - 1)
@@ -583,9 +582,10 @@ Public Class Optimalizace
 
             End If
 
-            ' j counts consecutive passes in which the first criterion values of the two lists
-            ' match. The loop ends once it exceeds Pocet_kroku.
-            If Math.Abs(Populace(0).kritfce - Populace_new(0).kritfce) = 0 Then
+            ' j counts consecutive passes in which the best criterion values of the two lists
+            ' match. The new list is not sorted yet, so its best is looked for. The loop ends once
+            ' j exceeds Pocet_kroku.
+            If Math.Abs(Populace.Min(Function(p) p.kritfce) - Populace_new.Min(Function(p) p.kritfce)) = 0 Then
                 j += 1
             Else
                 j = 0

@@ -10,6 +10,7 @@ Public Class Uzke_misto
     Private Sub PocDruhZak_Button_Click(sender As Object, e As EventArgs) Handles PocDruhZak_Button.Click
         Dim iterator As Integer
         Dim iterator_2 As Integer
+        Dim pocet As Short
 
         ' The mode is read only here, so switching the radio button later has no effect until this
         ' button is clicked again.
@@ -19,8 +20,9 @@ Public Class Uzke_misto
             Matice_stejne_zakazky = False
         End If
 
-        If IsNumeric(PocDruhZak.Text) Then
-            PocetZakazek = Convert.ToInt16(PocDruhZak.Text)
+        ' A decimal count or one beyond the Short range is refused like text.
+        If Short.TryParse(PocDruhZak.Text, pocet) Then
+            PocetZakazek = pocet
             MaticeReady_Button.Enabled = True
             Matice1.Columns.Clear()
 
@@ -66,7 +68,7 @@ Public Class Uzke_misto
                     MaticePreserizeni(iterator_x, iterator_y) = 0
                 Else
                     If IsNumeric(pomocna_polozka) Then
-                        MaticePreserizeni(iterator_x, iterator_y) = Convert.ToInt32(pomocna_polozka)
+                        MaticePreserizeni(iterator_x, iterator_y) = CSng(pomocna_polozka)
                     Else
                         MsgBox("Matice musí obsahovat pouze čísla!")
                         ' Leaving here skips Form2, but cells already read stay in

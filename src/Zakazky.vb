@@ -390,6 +390,7 @@ Public Class Zakazky
             odstraneno(i, 2) = JSID(i, 2)
             odstraneno(i, 3) = JSID(i, 3)
         Next
+        reader.Close()
 
         ordering = "SELECT PROCPLN" + oznaceni + ".FIRSTJS FROM PART" + oznaceni + " INNER JOIN PROCPLN" + oznaceni + " ON PART" + oznaceni + ".PROCPLANID=PROCPLN" + oznaceni + ".PROCPLANID WHERE PARTID=?"
 
@@ -428,7 +429,8 @@ Public Class Zakazky
             i += 1
 
         Loop Until radek = " "
-        usek2 = utez(j - 1, 1)
+        ' A product that never passes the bottleneck keeps both offsets at 0.
+        If j > 0 Then usek2 = utez(j - 1, 1)
         connection.Close()
         reader.Close()
 
@@ -447,9 +449,9 @@ Public Class Zakazky
         Dim termin As Date
         For k = 0 To Zakazky_tabulka.Rows.Count - 1 'převod zakázky na třídu
             Try
-                ' Two day-month-year layouts are tried, with and without spaces after the dots. A
-                ' value matching neither throws.
-                termin = DateTime.ParseExact(Zakazky_tabulka.Rows(k).Cells(3).Value, "d. M. yyyy H:mm:ss", Nothing)
+                ' A date from the database is taken as it is. Text is tried in two day-month-year
+                ' layouts, with and without spaces after the dots. Text matching neither throws.
+                termin = If(TypeOf Zakazky_tabulka.Rows(k).Cells(3).Value Is Date, Zakazky_tabulka.Rows(k).Cells(3).Value, DateTime.ParseExact(Zakazky_tabulka.Rows(k).Cells(3).Value, "d. M. yyyy H:mm:ss", Nothing))
             Catch ex As Exception
                 termin = DateTime.ParseExact(Zakazky_tabulka.Rows(k).Cells(3).Value, "d.M.yyyy H:mm:ss", Nothing)
 
@@ -470,9 +472,9 @@ Public Class Zakazky
             Zakazky_tabulka.Rows(k).Cells(5).Value = obj_zakazky.vyroba
 
             priorita = Zakazky_tabulka.Rows(k).Cells(4).Value
-            ' Priority 0 becomes weight 1 and priorities above 1 are tripled, for example 2
+            ' Priorities 0 and 1 become weight 1 and priorities above 1 are tripled, for example 2
             ' becomes 6.
-            If priorita = 0 Then
+            If priorita <= 1 Then
                 obj_zakazky.priorita = 1
             ElseIf priorita > 1 Then
                 obj_zakazky.priorita = priorita * 3

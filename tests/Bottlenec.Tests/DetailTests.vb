@@ -58,6 +58,7 @@ Public Class DetailTests
     <Theory>
     <InlineData("1-2-3")>
     <InlineData("1-2-3-4-5-6-7")>
+    <InlineData("1-1-3-4-5-6")>
     Public Sub Malformed_own_solution_gives_the_error_and_leaves_no_column(reseni As String)
         Ui.Bezet(Sub()
                      Dim d = Otevrit_detail()

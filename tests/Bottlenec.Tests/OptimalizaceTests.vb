@@ -26,6 +26,19 @@ Public Class OptimalizaceTests
     End Sub
 
     <Fact>
+    Public Sub Start_with_two_orders_crosses_them_over()
+        Ui.Bezet(Sub()
+                     Program1.Otevrit_databazi(Program1.Databaze_s("DELETE FROM ORDER001 WHERE ORDERID NOT IN ('Z001', 'Z002');"))
+                     Program1.Vybrat("FREZA")
+                     Formy.Zakazky.Optimalizace_button.PerformClick()
+                     Dim o = Formy.Optimalizace
+                     o.Start_optim.PerformClick()
+                     Assert.Equal(10, o.Tabulka_reseni.Rows.Count)
+                     Assert.All(o.Tabulka_reseni.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.Contains(CStr(r.Cells(0).Value), {"1-2", "2-1"}))
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Criterion_weighs_changeover_and_the_priority_weighted_delay_over_the_tolerance()
         Ui.Bezet(Sub()
                      Program1.Optimalizace_otevrit()

@@ -1,3 +1,6 @@
+Imports System.Globalization
+Imports System.Threading
+
 Public Class ZakazkyTests
 
     <Fact>
@@ -107,6 +110,26 @@ Public Class ZakazkyTests
                      Assert.Equal(7, z.Zakazky_tabulka.Columns.Count)
                      Assert.Equal(6, z.ListZakazek.Count)
                      Assert.Equal({9.0F, 9.0F}, {z.ListZakazek(0).termin, z.Zakazky_tabulka.Rows(0).Cells(6).Value})
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Optimalizace_takes_orders_off_the_bottleneck_priority_one_and_due_dates_in_another_culture()
+        Ui.Bezet(Sub()
+                     Program1.Otevrit_databazi(Program1.Databaze_s("UPDATE ORDER001 SET PRIORITY = 1 WHERE ORDERID = 'Z003';"))
+                     Program1.Vybrat("PILA")
+                     Dim z = Formy.Zakazky
+                     z.Datum_zacatku.Value = Program1.Zacatek
+                     Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+                     Try
+                         z.Optimalizace_button.PerformClick()
+                     Finally
+                         Thread.CurrentThread.CurrentCulture = New CultureInfo("cs-CZ")
+                     End Try
+                     ' Z002 (VYR-B) never passes PILA; Z003 has priority 1, after Z002's 2.
+                     Dim b = z.ListZakazek(1), c = z.ListZakazek(2)
+                     Assert.Equal({0F, 0F, 1.0F}, {b.termin_zacatku, b.termin_konce, c.priorita})
+                     Assert.Equal(27.0F, z.ListZakazek(3).termin)
                  End Sub)
     End Sub
 End Class
