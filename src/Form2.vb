@@ -754,7 +754,6 @@ dalsi_v_chaosu:
 
     Private Sub Button_optimalizace_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_optimalizace.Click
         Optim_only = True
-        Graf_only = False
         Doba_termin_OK_Click(sender, e)
         Optim_only = False
         If zadani_hodnot = False Then
