@@ -1,6 +1,6 @@
 Public Class DetailTests
 
-    ''' <summary>O1, O2 and D1: one saved solution, then Detail opened from Optimalizace.</summary>
+    ''' <summary>One saved solution, then Detail opened from Optimalizace.</summary>
     Friend Shared Function Otevrit_detail() As Bottlenec.Detail
         Program1.Optimalizace_otevrit()
         Formy.Optimalizace.Start_optim.PerformClick()

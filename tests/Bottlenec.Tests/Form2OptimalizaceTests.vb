@@ -1,6 +1,6 @@
 Public Class Form2OptimalizaceTests
 
-    ''' <summary>F2: the typed orders handed on to the Optimalizace window.</summary>
+    ''' <summary>The typed orders handed on to the Optimalizace window.</summary>
     Private Shared Function Optimalizace_otevrit() As Bottlenec.Optimalizace
         Program2.Matice_zadat()
         Program2.Doby_zadat()

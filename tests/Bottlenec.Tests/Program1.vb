@@ -26,7 +26,7 @@ Friend Module Program1
         Return Ui.Krok(Sub() Formy.Zakazky.Create_matrix_button.PerformClick())
     End Function
 
-    ''' <summary>Z1 to Z3: the sample orders handed to the Optimalizace window.</summary>
+    ''' <summary>The sample orders handed to the Optimalizace window.</summary>
     Public Sub Optimalizace_otevrit()
         Otevrit_databazi()
         Vybrat("FREZA")

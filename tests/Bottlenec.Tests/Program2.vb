@@ -8,7 +8,7 @@ Friend Module Program2
     Public ReadOnly Vyroba As String() = {"2", "3", "1"}
     Public ReadOnly Termin As String() = {"4", "6", "3"}
 
-    ''' <summary>U1 and U2: the matrix typed in and confirmed, which opens Form2.</summary>
+    ''' <summary>The matrix typed in and confirmed, which opens Form2.</summary>
     Public Function Matice_zadat(Optional bunka As String = Nothing) As List(Of String)
         Dim u = Formy.Uzke_misto
         u.Show()
@@ -31,7 +31,7 @@ Friend Module Program2
         Next
     End Sub
 
-    ''' <summary>F1: Form2's Graf button with the typed orders.</summary>
+    ''' <summary>Form2's Graf button with the typed orders.</summary>
     Public Function Graf_otevrit() As Bottlenec.Graf
         Matice_zadat()
         Doby_zadat()
