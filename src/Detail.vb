@@ -7,9 +7,7 @@ Public Class Detail
     Dim zacatek() As Single
     Dim Konec() As Single
     Dim termin() As Single
-    Dim id_zak() As String
     Dim datum As Date
-    Dim index As Integer
     Dim celkova_doba_vyroby As Single
 
 
@@ -159,14 +157,12 @@ Public Class Detail
         ReDim zpozdeni(pocetzakazek - 1)
         ReDim zacatek(pocetzakazek - 1)
         ReDim Konec(pocetzakazek - 1)
-        ReDim id_zak(pocetzakazek - 1)
         ReDim termin(pocetzakazek - 1)
         celkova_doba_vyroby = 0
 
-        'Do id_zakazky vložím hodnoty ID a do termin vložím terminy odevzdání
+        'Do termin vložím terminy odevzdání
         For i = 0 To kombi.Length - 1
             zpozdeni(i) = 0
-            id_zak(i) = Zakazky.Zakazky_tabulka.Rows(kombi(i) - 1).Cells(0).Value
             termin(i) = Zakazky.ListZakazek(kombi(i) - 1).termin
         Next
 
@@ -175,7 +171,6 @@ Public Class Detail
         ' that order start at 0.
         max = Zakazky.ListZakazek(kombi(0) - 1).termin_zacatku
         Dim zmena_retezce As Single
-        Dim vazene_zpozdeni As Single
 
         For i = 0 To kombi.Length - 1
             ' Example: max 5, termin_zacatku 5, vyroba 8 and termin 10 give start 0 and finish 8.
@@ -185,13 +180,7 @@ Public Class Detail
             ' negative value means the order ends early and is shown as is.
             zmena_retezce = max + (Zakazky.ListZakazek(kombi(i) - 1).vyroba - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku) - Zakazky.ListZakazek(kombi(i) - 1).termin
 
-            If zmena_retezce < 0 Then
-                vazene_zpozdeni += 0
-                zpozdeni(i) = zmena_retezce
-            Else
-                vazene_zpozdeni += zmena_retezce * Zakazky.ListZakazek(kombi(i) - 1).priorita
-                zpozdeni(i) = zmena_retezce
-            End If
+            zpozdeni(i) = zmena_retezce
 
             'Zjištění celkové doby výroby
             If i = kombi.Length - 1 Then

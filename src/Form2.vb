@@ -8,7 +8,6 @@ Public Class Form2
     'NOTE: 1 hod = 60 min, 1 den =24 hod
 
 
-    Public Pole(Uzke_misto.PocetZakazek - 1) As Integer
     Public txtOutput As String
     ''' <summary>
     ''' Holds the sequence being tested, one order number per position. Position 0 is never used, so
@@ -101,7 +100,6 @@ Public Class Form2
     Private Sub Min_cas()
 
         Dim i As Integer
-        Dim pocatek As Integer = 1
 
         If Uzke_misto.PocetZakazek < 8 Then
 
@@ -259,7 +257,6 @@ dalsi_v_poradi:
         Dim radek As Integer
         Dim Doba, Termin As Double
 
-        Dim i As String = "Vysledek" & Environment.NewLine
         For radek = 1 To Uzke_misto.PocetZakazek
 
             ' Both cells must be numeric. Empty cells stop the whole read and leave zadani_hodnot
@@ -430,7 +427,6 @@ dalsi_v_poradi:
     End Sub
 
     Private Sub NovePoradiZakazek(ByVal index As Integer)
-        Dim cas As Single
         ' The best finish so far is one value for every recursive call; PrvniReseni sets it first.
         Static minimalni_cas As Single
 
@@ -499,7 +495,7 @@ dalsi_v_chaosu:
         txtOutput += Environment.NewLine & Environment.NewLine & "Pořadí a čas vyhotovení zakázek: " & Environment.NewLine
         Dim i As Integer
 
-        Dim preserizeni, absolutni_cas, vyhotoveni, zpozdeni, pomocna As Single
+        Dim preserizeni, absolutni_cas, vyhotoveni, zpozdeni As Single
         vyhotoveni = 0
         For i = 1 To Uzke_misto.PocetZakazek
             If i = 1 Then
@@ -521,7 +517,7 @@ dalsi_v_chaosu:
 
     'Vypocet minimalniho celkoveho zpozdeni. Resi zpozdeni vyroby zakazek. Primarni funkce.
     Private Sub Vypocet_minzpozdeni(ByVal index As Integer)
-        Dim preserizeni, zpocet, vyhotoveni As Single
+        Dim preserizeni, vyhotoveni As Single
 
         Do
             Vysledne_pole(index + 1) = 1
@@ -636,12 +632,10 @@ dalsi_v_chaosu:
     Private Sub Dynamicka_mezera()
 
         Dim Zakazka, index As Integer
-        Dim Zpozdeni_soucet, soucet_bez_zpozdeni, preserizeni, cela_series, soucet_rozsireni, soucet As Single
-        index = 0
+        Dim Zpozdeni_soucet, soucet_bez_zpozdeni, preserizeni, soucet As Single
 
         ' Reads rows written by Kombinace, so it needs fewer than 8 orders.
         For index = 0 To Faktorial(Uzke_misto.PocetZakazek) - 1
-            cela_series = 0
             Zpozdeni_soucet = 0
             soucet_bez_zpozdeni = 0
 
@@ -654,7 +648,6 @@ dalsi_v_chaosu:
                     preserizeni = Uzke_misto.MaticePreserizeni(Pole_vysledku(index, Zakazka - 2) - 1, Pole_vysledku(index, Zakazka - 1) - 1) / 60
                 End If
                 soucet = Vyroba_zakazky(Pole_vysledku(index, Zakazka - 1) - 1) + preserizeni
-                cela_series += preserizeni + Vyroba_zakazky(Pole_vysledku(index, Zakazka - 1) - 1)
 
                 ' Signed lateness in hours, negative meaning slack. Example: times 2 h and 3 h, a
                 ' 30 min changeover, both due at 4: first -2, second 2+0.5+3-4 = 1.5.
@@ -663,7 +656,6 @@ dalsi_v_chaosu:
                 Zpozdeni_soucet += soucet + soucet_bez_zpozdeni - Termin_zakazky(Pole_vysledku(index, Zakazka - 1) - 1)
                 soucet_bez_zpozdeni += soucet
             Next
-            soucet_rozsireni = cela_series
             ' Column n sums the signed values, so -2 and 1.5 give -0.5.
             Dynamicke_pole(index, Uzke_misto.PocetZakazek) = Zpozdeni_soucet
         Next
@@ -769,7 +761,7 @@ dalsi_v_chaosu:
         Dim pom_zakazka As Zakazka
         Dim dalsi_rozdil, Vysledne_zpozdeni, preserizeni, vyhotoveni As Single
         Dim sseznam_jmen As New List(Of Zakazka)
-        Dim jemne_urceni_narazu, max_naraz, jemne_urceni_pozice, celkem_zpozdeni, ddoba_vyr As Single
+        Dim jemne_urceni_narazu, max_naraz, celkem_zpozdeni, ddoba_vyr As Single
 
         Dim koeficient As Integer
         Dim odchylka_vahy, odchylka_naraz, odchylka_pozice As Single

@@ -2,16 +2,12 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Public Class Graf
     Public Pole_preserizeni() As Single
     Public Pole_nazvu() As String
-    Dim kombinace_nazev()
     Dim rozmer As Long
     Dim pocet_zakazek As Integer
 
     Dim Tolerance As Single
 
-    Dim nejlepsi(0 To 24) As Single
-
     Private Sub Graf_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ReDim kombinace_nazev(rozmer - 1)
         Dim velikost_okna As Size
         Dim bod As Point, bod_tabulka As Point, bod_ovladani As Point
         Dim velikost_okna_graf As Size
@@ -317,7 +313,6 @@ Public Class Graf
         Dim i As Integer
         Dim j As Integer
         Dim row_number As Integer = 0
-        Dim marked_row As Boolean
         Dim soucet_kladna_zpozdeni_kombinace As Single
 
         Tabulka_hodnot.Columns.Add("Jmeno", "Kombinace")
@@ -340,7 +335,6 @@ Public Class Graf
             Tabulka_hodnot.Rows(row_number).HeaderCell.Value = row_number + 1 & "."
             Tabulka_hodnot.Rows(row_number).Cells(0).Value = Pole_nazvu(i)
             Tabulka_hodnot.Rows(row_number).Cells(1).Value = Pole_preserizeni(i)
-            marked_row = False
             For j = 0 To pocet_zakazek - 1
                 ' The delay, gap and sum columns are added only with the first kept row. If every
                 ' sequence exceeds the tolerance, the table ends with just the name and changeover
@@ -371,7 +365,6 @@ Dalsi:
         Dim i As Integer
         Dim j As Integer
         Dim row_number As Integer = 0
-        Dim marked_row As Boolean
         Dim soucet_kladna_zpozdeni_kombinace As Single
 
         Tabulka_hodnot.Columns.Add("Jmeno", "Kombinace")
@@ -397,7 +390,6 @@ Dalsi:
             Tabulka_hodnot.Rows(row_number).HeaderCell.Value = row_number + 1 & "."
             Tabulka_hodnot.Rows(row_number).Cells(0).Value = Pole_nazvu(i)
             Tabulka_hodnot.Rows(row_number).Cells(1).Value = Pole_preserizeni(i)
-            marked_row = False
             For j = 0 To pocet_zakazek - 1
                 If row_number = 0 Then
                     Tabulka_hodnot.Columns.Add("Zpozdeni" & j, "Zpoždění " & j + 1 & ". zakázky [h]")

@@ -308,8 +308,6 @@ Public Class Zakazky
                     If chyba = 0 Then
 
                         kontrolovany_soucet = 0
-                        For i = 1 To Pocet_Druhu
-                        Next
 
                         For i = 1 To Pocet_Druhu - 1
                             ' Row is the product left and column is the product started. A pair
@@ -357,7 +355,6 @@ Public Class Zakazky
         Dim reader As OleDbDataReader
         Dim ordering As String
         Dim odstraneno(,) As String
-        Dim minim_hodnoty As Boolean = False
         Dim i As Integer
         Spocitat_dobu_vyroby_vyrobku = 0
         Dim radek As String
