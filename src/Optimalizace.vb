@@ -181,8 +181,7 @@ Public Class Optimalizace
             ' Below the tolerance it adds nothing. At or above it the whole value is weighted by
             ' priorita: tolerance 2, lateness 3 and priority 2 add 6.
             Zpozdeni_aktualni = termin_zacatku_aktualni + (Zakazky.ListZakazek(kombi(i) - 1).vyroba - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku) - Zakazky.ListZakazek(kombi(i) - 1).termin
-            If Zpozdeni_aktualni < 0 + Tolerance Then
-                Celkove_zpozdeni += 0
+            If Zpozdeni_aktualni < Tolerance Then
                 zpozdeni_pole(i) = Zpozdeni_aktualni
             Else
                 Celkove_zpozdeni += Zpozdeni_aktualni * Zakazky.ListZakazek(kombi(i) - 1).priorita
@@ -209,7 +208,6 @@ Public Class Optimalizace
 
     Private Sub Vytvorit_objekty_populace()
         Dim Uzel As Prvek
-        Uzel = New Prvek
 
         Dim i As Integer
         Dim j As Integer
@@ -458,11 +456,8 @@ Public Class Optimalizace
     Private Sub Run_genetic_algorithm()
 
         Dim Uzel1 As Prvek
-        Uzel1 = New Prvek
         Dim Uzel2 As Prvek
-        Uzel2 = New Prvek
         Dim Uzel3 As Prvek
-        Uzel3 = New Prvek
 
         Dim i As Integer
         Dim j As Integer
@@ -500,7 +495,6 @@ Public Class Optimalizace
             If PocetPopulace_prave Mod 2 = 1 Then
 
                 For i = 0 To PocetBestJedincuMutace
-                    Uzel1.jmeno = New Integer(PocetZakazek - 1) {}
                     ' The elite shares the parent's jmeno array instead of copying it. This holds
                     ' only while no code writes into a jmeno array in place.
                     Uzel1.jmeno = Populace(i).jmeno
@@ -518,8 +512,6 @@ Public Class Optimalizace
                     ' outside in. With the numbers above the pairs are (2,7), (3,6) and (4,5).
                     Krizeni(Populace(PocetBestJedincuMutace + 1 + i), Populace(k))
 
-                    Uzel2.jmeno = New Integer(PocetZakazek - 1) {}
-                    Uzel3.jmeno = New Integer(PocetZakazek - 1) {}
                     ' potomek1, potomek2 and mutant are fields that the next Krizeni or Mutace
                     ' call replaces with new arrays, so each result must be taken right after its
                     ' call.
@@ -535,7 +527,6 @@ Public Class Optimalizace
                 Next
 
                 For i = PocetKrizeni + PocetBestJedincuMutace + 1 To PocetPopulace - 1 'Vytvoření nové populace pomocí mutace
-                    Uzel1.jmeno = New Integer(PocetZakazek - 1) {}
                     Mutace(Populace(i))
                     Uzel1.jmeno = mutant
                     Uzel1.kritfce = Spocitat_hodnotu_kritfce(mutant)
@@ -545,7 +536,6 @@ Public Class Optimalizace
 
             ElseIf PocetPopulace_prave Mod 2 = 0 Then
                 For i = 0 To PocetBestJedincuMutace
-                    Uzel1.jmeno = New Integer(PocetZakazek - 1) {}
                     Uzel1.jmeno = Populace_new(i).jmeno
                     Uzel1.kritfce = Populace_new(i).kritfce
                     Populace.Add(Uzel1)
@@ -557,8 +547,6 @@ Public Class Optimalizace
                     k = PocetKrizeni + PocetBestJedincuMutace - i
                     Krizeni(Populace_new(PocetBestJedincuMutace + 1 + i), Populace_new(k))
 
-                    Uzel2.jmeno = New Integer(PocetZakazek - 1) {}
-                    Uzel3.jmeno = New Integer(PocetZakazek - 1) {}
                     Uzel2.jmeno = potomek1
                     Uzel3.jmeno = potomek2
 
@@ -572,7 +560,6 @@ Public Class Optimalizace
                 Next
 
                 For i = PocetKrizeni + PocetBestJedincuMutace + 1 To PocetPopulace - 1 'Vytvoření nové populace pomocí mutace
-                    Uzel1.jmeno = New Integer(PocetZakazek - 1) {}
                     Mutace(Populace_new(i))
                     Uzel1.jmeno = mutant
                     Uzel1.kritfce = Spocitat_hodnotu_kritfce(mutant)
