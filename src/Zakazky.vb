@@ -201,8 +201,8 @@ Public Class Zakazky
 
             connection.Open()
 
-            Dim ordering As String = "SELECT PARTID1, PARTID2, ATIME FROM LOOKUP" + oznaceni + " WHERE RESID=?"
-            Dim command As New OleDbCommand(ordering, connection)
+            Dim dotaz As String = "SELECT PARTID1, PARTID2, ATIME FROM LOOKUP" + oznaceni + " WHERE RESID=?"
+            Dim command As New OleDbCommand(dotaz, connection)
             command.Parameters.AddWithValue("@RESID", Zdroj)
             Dim reader As OleDbDataReader = command.ExecuteReader
 
@@ -353,16 +353,16 @@ Public Class Zakazky
     Private Function Spocitat_dobu_vyroby_vyrobku(vyrobek As String) As Single
         Dim command As OleDbCommand
         Dim reader As OleDbDataReader
-        Dim ordering As String
-        Dim odstraneno(,) As String
+        Dim dotaz As String
+        Dim kroky(,) As String
         Dim i As Integer
         Spocitat_dobu_vyroby_vyrobku = 0
         Dim radek As String
         connection.Open()
         'Tato akce je první, protože slouží pro zmapování všech úkonů, které jsou pro danou výrobu vykonány
 
-        ordering = "SELECT JOBSTEP" + oznaceni + ".JSID, JOBSTEP" + oznaceni + ".NEXTJSID, JOBSTEP" + oznaceni + ".STEPEXP, JOBSTEP" + oznaceni + ".RESID1 FROM PART" + oznaceni + " INNER JOIN JOBSTEP" + oznaceni + " ON PART" + oznaceni + ".PROCPLANID=JOBSTEP" + oznaceni + ".PROCPLANID WHERE PARTID=?"
-        command = New OleDbCommand(ordering, connection)
+        dotaz = "SELECT JOBSTEP" + oznaceni + ".JSID, JOBSTEP" + oznaceni + ".NEXTJSID, JOBSTEP" + oznaceni + ".STEPEXP, JOBSTEP" + oznaceni + ".RESID1 FROM PART" + oznaceni + " INNER JOIN JOBSTEP" + oznaceni + " ON PART" + oznaceni + ".PROCPLANID=JOBSTEP" + oznaceni + ".PROCPLANID WHERE PARTID=?"
+        command = New OleDbCommand(dotaz, connection)
         command.Parameters.AddWithValue("@PARTID", vyrobek)
         reader = command.ExecuteReader
         Dim k As Integer = 0
@@ -376,22 +376,22 @@ Public Class Zakazky
             JSID(k, 3) = reader.GetValue(3).ToString
             k = k + 1
         End While
-        Dim SJS As Integer = k
-        Dim pomft As Single
-        Dim utez(SJS, 1)
-        ReDim odstraneno(k, 3)
+        Dim pocet_kroku As Integer = k
+        Dim doba_kroku As Single
+        Dim uzke_kroky(pocet_kroku, 1)
+        ReDim kroky(k, 3)
 
-        For i = 0 To SJS
-            odstraneno(i, 0) = JSID(i, 0)
-            odstraneno(i, 1) = JSID(i, 1)
-            odstraneno(i, 2) = JSID(i, 2)
-            odstraneno(i, 3) = JSID(i, 3)
+        For i = 0 To pocet_kroku
+            kroky(i, 0) = JSID(i, 0)
+            kroky(i, 1) = JSID(i, 1)
+            kroky(i, 2) = JSID(i, 2)
+            kroky(i, 3) = JSID(i, 3)
         Next
         reader.Close()
 
-        ordering = "SELECT PROCPLN" + oznaceni + ".FIRSTJS FROM PART" + oznaceni + " INNER JOIN PROCPLN" + oznaceni + " ON PART" + oznaceni + ".PROCPLANID=PROCPLN" + oznaceni + ".PROCPLANID WHERE PARTID=?"
+        dotaz = "SELECT PROCPLN" + oznaceni + ".FIRSTJS FROM PART" + oznaceni + " INNER JOIN PROCPLN" + oznaceni + " ON PART" + oznaceni + ".PROCPLANID=PROCPLN" + oznaceni + ".PROCPLANID WHERE PARTID=?"
 
-        command = New OleDbCommand(ordering, connection)
+        command = New OleDbCommand(dotaz, connection)
         command.Parameters.AddWithValue("@PARTID", vyrobek)
         reader = command.ExecuteReader
 
@@ -404,18 +404,18 @@ Public Class Zakazky
         i = 0
         Do 'enumerace přes cestu výroby
 
-            If odstraneno(i, 0) = radek Then
-                pomft = Single.Parse(odstraneno(i, 2), NumberFormatInfo.InvariantInfo)
-                radek = odstraneno(i, 1)
-                Spocitat_dobu_vyroby_vyrobku += pomft
+            If kroky(i, 0) = radek Then
+                doba_kroku = Single.Parse(kroky(i, 2), NumberFormatInfo.InvariantInfo)
+                radek = kroky(i, 1)
+                Spocitat_dobu_vyroby_vyrobku += doba_kroku
 
-                If odstraneno(i, 3) = Zdroj Then 'Vyhledání procesu stroje (úzkého místa v cestě)
+                If kroky(i, 3) = Zdroj Then 'Vyhledání procesu stroje (úzkého místa v cestě)
                     If j = 0 Then
-                        usek1 = Spocitat_dobu_vyroby_vyrobku - pomft
+                        usek1 = Spocitat_dobu_vyroby_vyrobku - doba_kroku
                     End If
-                    utez(j, 1) = Spocitat_dobu_vyroby_vyrobku
+                    uzke_kroky(j, 1) = Spocitat_dobu_vyroby_vyrobku
 
-                    utez(j, 0) = i
+                    uzke_kroky(j, 0) = i
                     j += 1
 
                 End If
@@ -427,7 +427,7 @@ Public Class Zakazky
 
         Loop Until radek = " "
         ' A product that never passes the bottleneck keeps both offsets at 0.
-        If j > 0 Then usek2 = utez(j - 1, 1)
+        If j > 0 Then usek2 = uzke_kroky(j - 1, 1)
         connection.Close()
         reader.Close()
 
