@@ -179,17 +179,17 @@ Public Class Form2
                     Next
 
                     'zjišťění kvůli poslední čísla, kdž mi for končí. 
-                    Dim ope As Boolean = True   'ope = rovnou tj zda je nalezena uplne prvni
+                    Dim prvni As Boolean = True   'zda je nalezena uplne prvni
                     ' The identity sequence 1,2,...,n is the first permutation reached, so it
                     ' seeds min. Later sequences replace it only if strictly cheaper, so on ties
                     ' the earlier one stays.
                     For a = 1 To Pocet_Druhu
                         If Vysledne_pole(a) <> a Then
-                            ope = False
+                            prvni = False
                         End If
                     Next
 
-                    If ope = True Then   'Pokud je a=1 pokud je to u hledani prvni
+                    If prvni = True Then   'Pokud je a=1 pokud je to u hledani prvni
                         min = soucet
                         For a = 1 To Pocet_Druhu
                             pom_pole(a) = Vysledne_pole(a)
@@ -356,7 +356,7 @@ dalsi_v_poradi:
 
     Private Sub Vypocitat_cas_vyhotoveni()
         'Overi zda je po preseriteni zakazek odstraneno zpozdeni.
-        Dim prektocenda As Boolean = False
+        Dim prekroceno As Boolean = False
         Dim jmeno As Integer
 
         Dim preserizeni As Single
@@ -375,10 +375,10 @@ dalsi_v_poradi:
             vyhotoveni += preserizeni + Vyroba_zakazky(pom_pole(jmeno) - 1)
             absolutni_cas = vyhotoveni
             If absolutni_cas > Termin_zakazky(pom_pole(jmeno) - 1) Then
-                prektocenda = True
+                prekroceno = True
             End If
         Next
-        If prektocenda Then
+        If prekroceno Then
             Preusporadani()
         Else
             Tisk_Usporadani()
@@ -760,8 +760,8 @@ dalsi_v_chaosu:
         Dim mezivysledek, soucet, minimum, zbyle_zakazky As Single
         Dim pom_zakazka As Zakazka
         Dim dalsi_rozdil, Vysledne_zpozdeni, preserizeni, vyhotoveni As Single
-        Dim sseznam_jmen As New List(Of Zakazka)
-        Dim jemne_urceni_narazu, max_naraz, celkem_zpozdeni, ddoba_vyr As Single
+        Dim seznam_jmen As New List(Of Zakazka)
+        Dim jemne_urceni_narazu, max_naraz, celkem_zpozdeni, doba_vyr As Single
 
         Dim koeficient As Integer
         Dim odchylka_vahy, odchylka_naraz, odchylka_pozice As Single
@@ -798,7 +798,7 @@ dalsi_v_chaosu:
             celkem_zpozdeni += pom_zakazka.rozdil
         End If
 
-        sseznam_jmen.Add(pom_zakazka)
+        seznam_jmen.Add(pom_zakazka)
         minimum = pole_zakazek(lepsi_rozdeleni - 1).vyrobni_doba / prace_stroje
         pole_zakazek(lepsi_rozdeleni - 1).zpozdeni = minimum - pole_zakazek(lepsi_rozdeleni - 1).termin * prace_stroje
         mezivysledek = pole_zakazek(lepsi_rozdeleni - 1).zpozdeni
@@ -809,18 +809,18 @@ dalsi_v_chaosu:
         Do
             dalsi_rozdil = 10000
             For Each kopie_zakazky In pole_zakazek
-                If Not sseznam_jmen.Any(Function(Zakazka) Zakazka.jmeno = kopie_zakazky.jmeno) Then
+                If Not seznam_jmen.Any(Function(Zakazka) Zakazka.jmeno = kopie_zakazky.jmeno) Then
 
-                    vyhotoveni = Uzke_misto.MaticePreserizeni(sseznam_jmen.Last.jmeno - 1, kopie_zakazky.jmeno - 1) / 1440
-                    ddoba_vyr = vyhotoveni + kopie_zakazky.vyrobni_doba
-                    kopie_zakazky.zpozdeni = minimum + ddoba_vyr - kopie_zakazky.termin
+                    vyhotoveni = Uzke_misto.MaticePreserizeni(seznam_jmen.Last.jmeno - 1, kopie_zakazky.jmeno - 1) / 1440
+                    doba_vyr = vyhotoveni + kopie_zakazky.vyrobni_doba
+                    kopie_zakazky.zpozdeni = minimum + doba_vyr - kopie_zakazky.termin
                     zbyle_zakazky = odchylka_vahy * vyhotoveni + odchylka_pozice * kopie_zakazky.zpozdeni
                     koeficient = RandomNumber((CInt((1 - (odchylka_naraz - jemne_urceni_narazu * poradi)) * 100)), 100)
 
                     If (zbyle_zakazky * koeficient) < dalsi_rozdil Then
                         dalsi_rozdil = zbyle_zakazky * koeficient
                         i = kopie_zakazky.jmeno
-                        mezivysledek = ddoba_vyr
+                        mezivysledek = doba_vyr
                         If kopie_zakazky.zpozdeni < 0 Then
                             Vysledne_zpozdeni = 0
                         Else
@@ -831,13 +831,13 @@ dalsi_v_chaosu:
                 End If
 
             Next
-            sseznam_jmen.Add(pole_zakazek(i - 1))
+            seznam_jmen.Add(pole_zakazek(i - 1))
             minimum += mezivysledek
             celkem_zpozdeni += Vysledne_zpozdeni
             poradi += 1
-        Loop Until sseznam_jmen.Count = pole_zakazek.Count
+        Loop Until seznam_jmen.Count = pole_zakazek.Count
 
-        For Each polozka As Zakazka In sseznam_jmen
+        For Each polozka As Zakazka In seznam_jmen
             MsgBox(polozka.jmeno)
         Next
         MsgBox("Celk zpo = " & celkem_zpozdeni)
