@@ -166,47 +166,49 @@ Public Class Detail
             termin(i) = Zakazky.ListZakazek(kombi(i) - 1).termin
         Next
 
-        Dim max As Single
-        ' max is the running clock in hours. Starting it at the first order's termin_zacatku makes
-        ' that order start at 0.
-        max = Zakazky.ListZakazek(kombi(0) - 1).termin_zacatku
-        Dim zmena_retezce As Single
+        Dim termin_zacatku_aktualni As Single
+        ' termin_zacatku_aktualni is the running clock in hours. Starting it at the first order's
+        ' termin_zacatku makes that order start at 0.
+        termin_zacatku_aktualni = Zakazky.ListZakazek(kombi(0) - 1).termin_zacatku
+        Dim zpozdeni_aktualni As Single
 
         For i = 0 To kombi.Length - 1
-            ' Example: max 5, termin_zacatku 5, vyroba 8 and termin 10 give start 0 and finish 8.
-            zacatek(i) = max - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku
+            ' Example: termin_zacatku_aktualni 5, termin_zacatku 5, vyroba 8 and termin 10 give start
+            ' 0 and finish 8.
+            zacatek(i) = termin_zacatku_aktualni - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku
             Konec(i) = zacatek(i) + Zakazky.ListZakazek(kombi(i) - 1).vyroba
             ' This equals finish minus deadline, so the numbers above give a delay of -2. A
             ' negative value means the order ends early and is shown as is.
-            zmena_retezce = max + (Zakazky.ListZakazek(kombi(i) - 1).vyroba - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku) - Zakazky.ListZakazek(kombi(i) - 1).termin
+            zpozdeni_aktualni = termin_zacatku_aktualni + (Zakazky.ListZakazek(kombi(i) - 1).vyroba - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku) - Zakazky.ListZakazek(kombi(i) - 1).termin
 
-            zpozdeni(i) = zmena_retezce
+            zpozdeni(i) = zpozdeni_aktualni
 
             'Zjištění celkové doby výroby
             If i = kombi.Length - 1 Then
-                ' Set only at the last position, from the clock value max has reached there.
-                celkova_doba_vyroby = max + Zakazky.ListZakazek(kombi(i) - 1).termin_konce - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku - Zakazky.ListZakazek(kombi(0) - 1).termin_zacatku
+                ' Set only at the last position, from the clock value termin_zacatku_aktualni has
+                ' reached there.
+                celkova_doba_vyroby = termin_zacatku_aktualni + Zakazky.ListZakazek(kombi(i) - 1).termin_konce - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku - Zakazky.ListZakazek(kombi(0) - 1).termin_zacatku
             End If
 
             'Pricteni preserizovaciho casu mezi vyrobky
             If i <> kombi.Length - 1 Then
-                Dim vyrazeni As Single
-                Dim ix, jx As Integer
+                Dim cas_prese As Single
+                Dim index_vyrobku, index_vyrobku_dalsiho As Integer
 
                 ' Consecutive orders of the same product need no changeover.
                 If Zakazky.ListZakazek(kombi(i) - 1).id_vyrobku = Zakazky.ListZakazek(kombi(i + 1) - 1).id_vyrobku Then
-                    vyrazeni = 0
+                    cas_prese = 0
                 Else
-                    ix = Zakazky.ListZakazek(kombi(i) - 1).index_vyrobku
-                    jx = Zakazky.ListZakazek(kombi(i + 1) - 1).index_vyrobku
+                    index_vyrobku = Zakazky.ListZakazek(kombi(i) - 1).index_vyrobku
+                    index_vyrobku_dalsiho = Zakazky.ListZakazek(kombi(i + 1) - 1).index_vyrobku
                     ' The changeover table is read with the current product as the row and the
                     ' next product as the column.
-                    vyrazeni = Zakazky.Serizovaci_tabulka.Rows(ix).Cells(jx).Value
+                    cas_prese = Zakazky.Serizovaci_tabulka.Rows(index_vyrobku).Cells(index_vyrobku_dalsiho).Value
                 End If
 
                 ' The clock moves on by the changeover plus the order's termin_konce minus
                 ' termin_zacatku, so the next order's start includes the changeover.
-                max = max + vyrazeni + (Zakazky.ListZakazek(kombi(i) - 1).termin_konce - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku)
+                termin_zacatku_aktualni = termin_zacatku_aktualni + cas_prese + (Zakazky.ListZakazek(kombi(i) - 1).termin_konce - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku)
             End If
 
         Next
