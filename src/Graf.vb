@@ -205,7 +205,7 @@ Public Class Graf
     Private Sub Naplneni_tabulky_oznaceni(ByVal omezeni As Single)
         Dim i As Integer
         Dim j As Integer
-        Dim marked_cell As Integer = 0
+        Dim marked_rows As Integer = 0
         Dim marked_row As Boolean
         Dim soucet_kladna_zpozdeni_kombinace As Single
 
@@ -241,7 +241,7 @@ Public Class Graf
 
             Tabulka_hodnot.Rows(i).Cells(pocet_zakazek + 2).Value = Form2.Dynamicke_pole(i, pocet_zakazek)
             If marked_row = True Then
-                marked_cell = marked_cell + 1
+                marked_rows = marked_rows + 1
                 For j = 0 To pocet_zakazek + 3
                     ' Red cells set in the loop above keep their colour. Every other cell of the
                     ' row turns orange, including the sum cell filled below.
@@ -254,14 +254,14 @@ Public Class Graf
             Tabulka_hodnot.Rows(i).Cells(pocet_zakazek + 3).Value = soucet_kladna_zpozdeni_kombinace
 
         Next
-        Pocet_radku_label.Text = "Označeno " & marked_cell & " z " & rozmer & " řádků"
+        Pocet_radku_label.Text = "Označeno " & marked_rows & " z " & rozmer & " řádků"
     End Sub
 
     Private Sub Naplneni_tabulky_oznaceni_soucet(ByVal omezeni As Single)
         Dim i As Integer
         Dim j As Integer
 
-        Dim marked_cell As Integer = 0
+        Dim marked_rows As Integer = 0
         Dim marked_row As Boolean
         Dim soucet_kladna_zpozdeni_kombinace As Single
 
@@ -296,7 +296,7 @@ Public Class Graf
             End If
 
             If marked_row = True Then
-                marked_cell = marked_cell + 1
+                marked_rows = marked_rows + 1
                 ' The loop stops at pocet_zakazek + 2 so that the red sum cell is not painted
                 ' orange.
                 For j = 0 To pocet_zakazek + 2
@@ -306,7 +306,7 @@ Public Class Graf
 
 
         Next
-        Pocet_radku_label.Text = "Označeno " & marked_cell & " z " & rozmer & " řádků"
+        Pocet_radku_label.Text = "Označeno " & marked_rows & " z " & rozmer & " řádků"
     End Sub
 
     Private Sub Naplneni_tabulky_odstraneni(ByVal omezeni As Single)

@@ -3,7 +3,7 @@ Public Class Uzke_misto
     Public PocetZakazek As Int16                                    'Pocet druhu zakazek
     Public Matice_stejne_zakazky As Boolean                         'True = je v matici i vstupni zakazka, False = neni v matici vstupni zakazka
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Uzke_misto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 
