@@ -117,7 +117,7 @@ Public Class Form2
 
             txtOutput += Environment.NewLine & "Idealní pořadí zakázek je: " & Environment.NewLine
             For i = 1 To Uzke_misto.PocetZakazek
-                txtOutput += CStr(pom_pole(i)) & ". "
+                txtOutput += pom_pole(i) & ". "
             Next
 
             txtOutput += Environment.NewLine & Environment.NewLine & "Celkový minimální přeseřizovací čas je " & min & " min." & Environment.NewLine
@@ -132,7 +132,7 @@ Public Class Form2
             txtOutput += Environment.NewLine & "Min čas 2.možnost " & Soucet_preserizeni_min & Environment.NewLine
 
             For i = 0 To Uzke_misto.PocetZakazek - 1    'poradi zakazek
-                txtOutput += CStr(PPole(i)) & " "
+                txtOutput += PPole(i) & " "
                 pom_pole(i + 1) = PPole(i)
             Next
 
@@ -201,7 +201,7 @@ Public Class Form2
                         Next
                     End If
 
-                    txtOutput += " = " & CStr(soucet)
+                    txtOutput += " = " & soucet
                     txtOutput += Environment.NewLine
                     sloupec = 0
                     ' radek advances only for kept permutations, so the row count ends at n!.
@@ -247,7 +247,7 @@ dalsi_v_poradi:
             DobaVyroby.Rows.Add()
         Next
         For i = 0 To Uzke_misto.PocetZakazek - 1
-            DobaVyroby.Rows(i).Cells(0).Value = "Zakázka číslo " & CStr(i + 1)
+            DobaVyroby.Rows(i).Cells(0).Value = "Zakázka číslo " & i + 1
         Next
 
 
@@ -510,7 +510,7 @@ dalsi_v_chaosu:
 
             If absolutni_cas > Termin_zakazky(pom_pole(i) - 1) Then
                 zpozdeni = absolutni_cas - Termin_zakazky(pom_pole(i) - 1)
-                txtOutput += " , zpoždění " & CStr(zpozdeni) & " h"
+                txtOutput += " , zpoždění " & zpozdeni & " h"
             End If
         Next
     End Sub

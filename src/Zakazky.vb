@@ -79,11 +79,11 @@ Public Class Zakazky
         Dim pozice As Integer = 0
         Do While reader.Read()
             If pozice = 0 Then
-                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(0).ToString)
-                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(1).ToString)
-                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(2).ToString)
-                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(3).ToString)
-                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(4).ToString)
+                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(0))
+                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(1))
+                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(2))
+                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(3))
+                Zakazky_tabulka.Columns.Add("jmeno", reader.GetName(4))
                 Zakazky_tabulka.Columns(3).Width = 150
             End If
             Zakazky_tabulka.Rows.Add()
@@ -105,9 +105,9 @@ Public Class Zakazky
         pozice = 0
         Do While reader.Read()
             If pozice = 0 Then
-                Vyrobky_tabulka.Columns.Add("jmeno", reader.GetName(0).ToString)
-                Vyrobky_tabulka.Columns.Add("jmeno", reader.GetName(1).ToString)
-                Vyrobky_tabulka.Columns.Add("jmeno", reader.GetName(2).ToString)
+                Vyrobky_tabulka.Columns.Add("jmeno", reader.GetName(0))
+                Vyrobky_tabulka.Columns.Add("jmeno", reader.GetName(1))
+                Vyrobky_tabulka.Columns.Add("jmeno", reader.GetName(2))
             End If
             Vyrobky_tabulka.Rows.Add()
             Vyrobky_tabulka.Rows(pozice).Cells(0).Value = reader.GetString(0)
