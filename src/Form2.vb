@@ -757,9 +757,9 @@ dalsi_v_chaosu:
 
     Private Sub Optimalizace_uzkeho_mista()
         Dim zak, poradi, lepsi_rozdeleni, i As Integer
-        Dim mezivysledek, soucet, minimum, zbyle_zakazky As Single
+        Dim mezivysledek, minimum, zbyle_zakazky As Single
         Dim pom_zakazka As Zakazka
-        Dim dalsi_rozdil, Vysledne_zpozdeni, preserizeni, vyhotoveni As Single
+        Dim dalsi_rozdil, Vysledne_zpozdeni, vyhotoveni As Single
         Dim seznam_jmen As New List(Of Zakazka)
         Dim jemne_urceni_narazu, max_naraz, celkem_zpozdeni, doba_vyr As Single
 
