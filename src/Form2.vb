@@ -266,15 +266,12 @@ dalsi_v_poradi:
                 zadani_hodnot = False
                 Exit Sub
             End If
-            ' Doba receives column 2 (due date) and Termin receives column 1 (production time).
-            ' The assignments below cross them back, so Vyroba_zakazky gets production time and
-            ' Termin_zakazky gets due date.
-            Doba = DobaVyroby.Rows(radek - 1).Cells(2).Value
-            Termin = DobaVyroby.Rows(radek - 1).Cells(1).Value
+            Termin = DobaVyroby.Rows(radek - 1).Cells(2).Value
+            Doba = DobaVyroby.Rows(radek - 1).Cells(1).Value
             ' Zero in either column is refused.
-            If IsNumeric(Doba) And IsNumeric(Termin) And Doba <> 0 And Termin <> 0 Then
-                Vyroba_zakazky(radek - 1) = Convert.ToSingle(Termin)
-                Termin_zakazky(radek - 1) = Convert.ToSingle(Doba)
+            If IsNumeric(Termin) And IsNumeric(Doba) And Termin <> 0 And Doba <> 0 Then
+                Vyroba_zakazky(radek - 1) = Convert.ToSingle(Doba)
+                Termin_zakazky(radek - 1) = Convert.ToSingle(Termin)
 
             Else
                 MsgBox("Neplatná hodnota! Zadávajte pouze čísla.")
