@@ -358,7 +358,6 @@ dalsi_v_poradi:
 
         Dim preserizeni As Single
         Dim vyhotoveni As Single
-        Dim absolutni_cas As Single
 
         For jmeno = 1 To Uzke_misto.PocetZakazek
 
@@ -370,8 +369,7 @@ dalsi_v_poradi:
             End If
             ' Cumulative completion time in hours, along the sequence that Min_cas put in pom_pole.
             vyhotoveni += preserizeni + Vyroba_zakazky(pom_pole(jmeno) - 1)
-            absolutni_cas = vyhotoveni
-            If absolutni_cas > Termin_zakazky(pom_pole(jmeno) - 1) Then
+            If vyhotoveni > Termin_zakazky(pom_pole(jmeno) - 1) Then
                 prekroceno = True
             End If
         Next
@@ -492,7 +490,7 @@ dalsi_v_chaosu:
         txtOutput += Environment.NewLine & Environment.NewLine & "Pořadí a čas vyhotovení zakázek: " & Environment.NewLine
         Dim i As Integer
 
-        Dim preserizeni, absolutni_cas, vyhotoveni, zpozdeni As Single
+        Dim preserizeni, vyhotoveni, zpozdeni As Single
         vyhotoveni = 0
         For i = 1 To Uzke_misto.PocetZakazek
             If i = 1 Then
@@ -502,11 +500,10 @@ dalsi_v_chaosu:
             End If
             vyhotoveni += preserizeni + Vyroba_zakazky(pom_pole(i) - 1)
             ' Completion and due date are both in hours.
-            absolutni_cas = vyhotoveni
-            txtOutput += Environment.NewLine & pom_pole(i) & ". zakázka hotová za " & absolutni_cas & " h, požadována " & Termin_zakazky(pom_pole(i) - 1) & " h"
+            txtOutput += Environment.NewLine & pom_pole(i) & ". zakázka hotová za " & vyhotoveni & " h, požadována " & Termin_zakazky(pom_pole(i) - 1) & " h"
 
-            If absolutni_cas > Termin_zakazky(pom_pole(i) - 1) Then
-                zpozdeni = absolutni_cas - Termin_zakazky(pom_pole(i) - 1)
+            If vyhotoveni > Termin_zakazky(pom_pole(i) - 1) Then
+                zpozdeni = vyhotoveni - Termin_zakazky(pom_pole(i) - 1)
                 txtOutput += " , zpoždění " & zpozdeni & " h"
             End If
         Next
@@ -514,7 +511,7 @@ dalsi_v_chaosu:
 
     'Vypocet minimalniho celkoveho zpozdeni. Resi zpozdeni vyroby zakazek. Primarni funkce.
     Private Sub Vypocet_minzpozdeni(ByVal index As Integer)
-        Dim preserizeni, vyhotoveni As Single
+        Dim preserizeni As Single
 
         Do
             Vysledne_pole(index + 1) = 1
@@ -543,11 +540,10 @@ dalsi_v_chaosu:
                             preserizeni = Uzke_misto.MaticePreserizeni(Vysledne_pole(a - 1) - 1, Vysledne_pole(a) - 1) / 60
                         End If
                         soucet += preserizeni + Vyroba_zakazky(Vysledne_pole(a) - 1)
-                        vyhotoveni = soucet
 
                         ' Per-order delay in hours. Early finishes count as 0, so slack on one
                         ' order never offsets delay on another.
-                        zpozdeni_zakazek(Vysledne_pole(a)) = vyhotoveni - Termin_zakazky(Vysledne_pole(a) - 1)
+                        zpozdeni_zakazek(Vysledne_pole(a)) = soucet - Termin_zakazky(Vysledne_pole(a) - 1)
                         If zpozdeni_zakazek(Vysledne_pole(a)) < 0 Then
                             zpozdeni_zakazek(Vysledne_pole(a)) = 0
                         End If
@@ -843,7 +839,6 @@ dalsi_v_chaosu:
     Private Sub Vytvoreni_objektu_zakazek()
 
         Dim index, j As Integer
-        Dim hodnota As Single
         Dim obj_zakazky As Zakazky.Zakazky_objekt
 
         ' Optimalizace and Detail read the orders from Zakazky, so they are handed on there. Each
@@ -864,8 +859,7 @@ dalsi_v_chaosu:
 
             ' Positive means production alone exceeds the due date. Example: 10 h due at 8 gives
             ' 2.
-            hodnota = pole_zakazek(index).vyrobni_doba - pole_zakazek(index).termin
-            pole_zakazek(index).rozdil = hodnota
+            pole_zakazek(index).rozdil = pole_zakazek(index).vyrobni_doba - pole_zakazek(index).termin
 
             obj_zakazky = New Zakazky.Zakazky_objekt With {.id = index, .id_zakazky = DobaVyroby.Rows(index).Cells(0).Value, .id_vyrobku = CStr(index + 1), .index_vyrobku = index,
                 .termin = Termin_zakazky(index), .vyroba = Vyroba_zakazky(index), .termin_konce = Vyroba_zakazky(index), .priorita = 1}
