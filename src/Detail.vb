@@ -170,7 +170,6 @@ Public Class Detail
         ' termin_zacatku_aktualni is the running clock in hours. Starting it at the first order's
         ' termin_zacatku makes that order start at 0.
         termin_zacatku_aktualni = Zakazky.ListZakazek(kombi(0) - 1).termin_zacatku
-        Dim zpozdeni_aktualni As Single
 
         For i = 0 To kombi.Length - 1
             ' Example: termin_zacatku_aktualni 5, termin_zacatku 5, vyroba 8 and termin 10 give start
@@ -179,9 +178,7 @@ Public Class Detail
             Konec(i) = zacatek(i) + Zakazky.ListZakazek(kombi(i) - 1).vyroba
             ' This equals finish minus deadline, so the numbers above give a delay of -2. A
             ' negative value means the order ends early and is shown as is.
-            zpozdeni_aktualni = termin_zacatku_aktualni + (Zakazky.ListZakazek(kombi(i) - 1).vyroba - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku) - Zakazky.ListZakazek(kombi(i) - 1).termin
-
-            zpozdeni(i) = zpozdeni_aktualni
+            zpozdeni(i) = termin_zacatku_aktualni + (Zakazky.ListZakazek(kombi(i) - 1).vyroba - Zakazky.ListZakazek(kombi(i) - 1).termin_zacatku) - Zakazky.ListZakazek(kombi(i) - 1).termin
 
             'Zjištění celkové doby výroby
             If i = kombi.Length - 1 Then
